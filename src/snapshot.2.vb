@@ -1,0 +1,515 @@
+Imports Lumenera.USB
+Imports Lumenera.USB.dll
+Imports System.Threading
+Imports System.Drawing.Imaging
+Partial Public Class snapshot
+    Inherits System.Windows.Forms.Form
+#Region "Snapshot Code"
+
+    'This is the dual camera demo snapshot.
+    Private Sub DualSnapshotBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Dim conversion As LucamConversion
+        Dim convert2 As LucamConversion
+        Dim bd As BitmapData
+        Dim bm As Bitmap
+        Dim rect As Rectangle
+        Dim framesuccess As Boolean
+        Dim mythread As New mythread
+        ' These start False because the wait loop after the threads start exits only once both are
+        ' True.
+        mythread.tread1 = False
+        mythread.tread2 = False
+
+        mythread.cam1 = hCam
+        mythread.cam2 = hCamCam2
+
+        mythread.snapcam1.BufferLastFrame = False
+        ' Every text box is parsed here on the UI thread, so empty or non-numeric text throws a
+        ' FormatException before any thread or camera call starts.
+        mythread.snapcam1.Exposure = Convert.ToSingle(ExposureTB.Text)
+        mythread.snapcam1.ExposureDelay = Convert.ToSingle(ExposureDelayTB.Text)
+        mythread.snapcam1.Format.FlagsX = 0
+        mythread.snapcam1.Format.FlagsY = 0
+        mythread.snapcam1.Format.Height = Convert.ToInt32(HeightTB.Text)
+        ' 0 and 1 must stay equal to PF_8 and PF_16, because only those two values reach the
+        ' conversion branches below.
+        mythread.snapcam1.Format.PixelFormat = 0
+
+        If Pf16RB.Checked = True Then
+            mythread.snapcam1.Format.PixelFormat = 1
+        End If
+
+        ' One text box feeds both axes, so subsampling is always the same in X and Y.
+        mythread.snapcam1.Format.SubSampleX = Convert.ToInt16(SubTB.Text)
+        mythread.snapcam1.Format.SubSampleY = Convert.ToInt16(SubTB.Text)
+        mythread.snapcam1.Format.Width = Convert.ToInt32(WidthTB.Text)
+        mythread.snapcam1.Format.X = Convert.ToInt32(XTB.Text)
+        mythread.snapcam1.Format.Y = Convert.ToInt32(YTB.Text)
+        mythread.snapcam1.Gain = Convert.ToSingle(GainTB.Text)
+        mythread.snapcam1.GainBlue = Convert.ToSingle(GainBlueTB.Text)
+        mythread.snapcam1.GainGrn1 = Convert.ToSingle(GainGreen1TB.Text)
+        mythread.snapcam1.GainGrn2 = Convert.ToSingle(GainGreen2TB.Text)
+        mythread.snapcam1.GainRed = Convert.ToSingle(GainRedTB.Text)
+        mythread.snapcam1.ShutterType = 0
+        mythread.snapcam1.StrobeDelay = Convert.ToSingle(StrobeDelayTB.Text)
+        mythread.snapcam1.StrobeFlags = 0
+        If StrobeCB.Checked = True Then
+            mythread.snapcam1.StrobeFlags = 1
+        End If
+        mythread.snapcam1.Timeout = Convert.ToSingle(TimeoutTB.Text)
+        mythread.snapcam1.UseHwTrigger = False
+        If TriggerCB.Checked = True Then
+            mythread.snapcam1.UseHwTrigger = True
+        End If
+
+        mythread.snapcam2.BufferLastFrame = False
+        mythread.snapcam2.Exposure = Convert.ToSingle(ExposureCam2TB.Text)
+        mythread.snapcam2.ExposureDelay = Convert.ToSingle(ExposureDelayCam2TB.Text)
+        mythread.snapcam2.Format.FlagsX = 0
+        mythread.snapcam2.Format.FlagsY = 0
+        mythread.snapcam2.Format.Height = Convert.ToInt32(HeightCam2TB.Text)
+        mythread.snapcam2.Format.PixelFormat = 0
+
+        If Pf16Cam2RB.Checked = True Then
+            mythread.snapcam2.Format.PixelFormat = 1
+        End If
+
+        mythread.snapcam2.Format.SubSampleX = Convert.ToInt16(SubCam2TB.Text)
+        mythread.snapcam2.Format.SubSampleY = Convert.ToInt16(SubCam2TB.Text)
+        mythread.snapcam2.Format.Width = Convert.ToInt32(WidthCam2TB.Text)
+        mythread.snapcam2.Format.X = Convert.ToInt32(XCam2TB.Text)
+        mythread.snapcam2.Format.Y = Convert.ToInt32(YCam2TB.Text)
+        mythread.snapcam2.Gain = Convert.ToSingle(GainCam2TB.Text)
+        mythread.snapcam2.GainBlue = Convert.ToSingle(BlueGainCam2TB.Text)
+        mythread.snapcam2.GainGrn1 = Convert.ToSingle(Green1GainCam2TB.Text)
+        mythread.snapcam2.GainGrn2 = Convert.ToSingle(Green2GainCam2TB.Text)
+        mythread.snapcam2.GainRed = Convert.ToSingle(RedGainCam2TB.Text)
+        mythread.snapcam2.ShutterType = 0
+        mythread.snapcam2.StrobeDelay = Convert.ToSingle(StrobeDelayCam2TB.Text)
+        mythread.snapcam2.StrobeFlags = 0
+        If StrobeCam2CB.Checked = True Then
+            mythread.snapcam2.StrobeFlags = 1
+        End If
+        mythread.snapcam2.Timeout = Convert.ToSingle(TimeoutCam2TB.Text)
+        mythread.snapcam2.UseHwTrigger = False
+        If TriggerCam2CB.Checked = True Then
+            mythread.snapcam2.UseHwTrigger = True
+        End If
+
+
+        ' Both snapshots run on separate threads so the two cameras expose at about the same time;
+        ' which thread starts first does not matter to the wait below.
+        Dim thread1 As New System.Threading.Thread(AddressOf mythread.Cam1Snap)
+        Dim thread2 As New System.Threading.Thread(AddressOf mythread.Cam2Snap)
+        thread2.Start()
+        thread1.Start()
+
+        'test if all snapshot threads have completed
+        Do While (mythread.tread1 = False) Or (mythread.tread2 = False)
+        Loop
+        ' VB "/" divides as Double, so a subsample of 0 gives Infinity and Convert.ToInt32 throws
+        ' OverflowException. Example: 1280x1024 with subsample 2 gives 640*512 = 327680 bytes for
+        ' 8-bit and 655360 for 16-bit.
+        sizeImage = (Convert.ToInt32((mythread.snapcam1.Format.Width / mythread.snapcam1.Format.SubSampleX) * (mythread.snapcam1.Format.Height / mythread.snapcam1.Format.SubSampleY)))
+        If mythread.snapcam1.Format.PixelFormat = LucamPixelFormat.PF_16 Then
+            sizeImage = sizeImage * 2
+        End If
+        sizeImageCam2 = (Convert.ToInt32((mythread.snapcam2.Format.Width / mythread.snapcam2.Format.SubSampleX) * (mythread.snapcam2.Format.Height / mythread.snapcam2.Format.SubSampleY)))
+        If mythread.snapcam2.Format.PixelFormat = LucamPixelFormat.PF_16 Then
+            sizeImageCam2 = sizeImageCam2 * 2
+        End If
+
+        ReDim rawImage(sizeImage)
+        ' Because sizeImage is already doubled for 16-bit, times 3 gives the 6 bytes per pixel
+        ' that the 48bpp copy below needs. Example: 640x512 gives 327680*2*3 = 1966080 bytes, the
+        ' same as width*height*3*2.
+        ReDim rgbImage(sizeImage * 3)
+        ReDim rawImageCam2(sizeImageCam2)
+        ReDim rgbImageCam2(sizeImageCam2 * 3)
+        rawImage = mythread.rawImageCam1
+        rawImageCam2 = mythread.rawImageCam2
+        'convert raw data to RGB and store into pictureBufferNB array
+        Select Case DemosaicingMethodCB.SelectedIndex
+            Case 0
+                conversion.DemosaicMethod = LucamDemosaicMethod.Downsample
+            Case 1
+                conversion.DemosaicMethod = LucamDemosaicMethod.BilinearInterpolation
+            Case 2
+                conversion.DemosaicMethod = LucamDemosaicMethod.DiscardGreen
+            Case 3
+                conversion.DemosaicMethod = LucamDemosaicMethod.SimpleMethodGrad
+            Case 4
+                conversion.DemosaicMethod = LucamDemosaicMethod.BetterMethodGrad
+            Case Else
+                conversion.DemosaicMethod = LucamDemosaicMethod.DiscardGreen
+        End Select
+
+        ' Same positional mapping as above. Any index outside 0-6 falls back to the identity
+        ' matrix.
+        Select Case ColorCorrectionMatrixCB.SelectedIndex
+            Case 0
+                conversion.CorrectionMatrix = LucamCorrectionMatrix.LucamDeviceToSrgb
+            Case 1
+                conversion.CorrectionMatrix = LucamCorrectionMatrix.LucamDeviceToAdobe
+            Case 2
+                conversion.CorrectionMatrix = LucamCorrectionMatrix.LucamIdentity
+            Case 3
+                conversion.CorrectionMatrix = LucamCorrectionMatrix.LucamDeviceToAppleRGB
+            Case 4
+                conversion.CorrectionMatrix = LucamCorrectionMatrix.LucamDeviceToeciRGB
+            Case 5
+                conversion.CorrectionMatrix = LucamCorrectionMatrix.LucamDeviceToColorMatch
+            Case 6
+                conversion.CorrectionMatrix = LucamCorrectionMatrix.LucamDeviceToBestRGB
+            Case Else
+                conversion.CorrectionMatrix = LucamCorrectionMatrix.LucamIdentity
+        End Select
+
+        Select Case DemosaicingCam2CB.SelectedIndex
+            Case 0
+                convert2.DemosaicMethod = LucamDemosaicMethod.Downsample
+            Case 1
+                convert2.DemosaicMethod = LucamDemosaicMethod.BilinearInterpolation
+            Case 2
+                convert2.DemosaicMethod = LucamDemosaicMethod.DiscardGreen
+            Case 3
+                convert2.DemosaicMethod = LucamDemosaicMethod.SimpleMethodGrad
+            Case 4
+                convert2.DemosaicMethod = LucamDemosaicMethod.BetterMethodGrad
+            Case Else
+                convert2.DemosaicMethod = LucamDemosaicMethod.DiscardGreen
+        End Select
+        Select Case ColorCorrectionMatrixCam2CB.SelectedIndex
+            Case 0
+                convert2.CorrectionMatrix = LucamCorrectionMatrix.LucamDeviceToSrgb
+            Case 1
+                convert2.CorrectionMatrix = LucamCorrectionMatrix.LucamDeviceToAdobe
+            Case 2
+                convert2.CorrectionMatrix = LucamCorrectionMatrix.LucamIdentity
+            Case 3
+                convert2.CorrectionMatrix = LucamCorrectionMatrix.LucamDeviceToAppleRGB
+            Case 4
+                convert2.CorrectionMatrix = LucamCorrectionMatrix.LucamDeviceToeciRGB
+            Case 5
+                convert2.CorrectionMatrix = LucamCorrectionMatrix.LucamDeviceToColorMatch
+            Case 6
+                convert2.CorrectionMatrix = LucamCorrectionMatrix.LucamDeviceToBestRGB
+            Case Else
+                convert2.CorrectionMatrix = LucamCorrectionMatrix.LucamIdentity
+        End Select
+        If mythread.snapcam1.Format.PixelFormat = LucamPixelFormat.PF_8 Then
+            ' The size passed here must match the one used for sizeImage, or the buffers and the
+            ' bitmap disagree. Each dimension is rounded on its own (1001/2 = 500.5 rounds to 500,
+            ' to even), while sizeImage rounds the product.
+            framesuccess = dll.LucamConvertFrameToRgb24(hCam, rgbImage, rawImage, Convert.ToInt32(mythread.snapcam1.Format.Width / mythread.snapcam1.Format.SubSampleX), Convert.ToInt32(mythread.snapcam1.Format.Height / mythread.snapcam1.Format.SubSampleY), mythread.snapcam1.Format.PixelFormat, conversion)
+            If Not framesuccess Then
+                MessageBox.Show("Error: Cannot convert first camera Raw Image to RGB Image")
+                ' Leaving here skips the second camera as well, so a failure on camera 1 leaves
+                ' camera 2's previous image on screen.
+                Exit Sub
+            End If
+            bm = New Bitmap(Convert.ToInt32(mythread.snapcam1.Format.Width / mythread.snapcam1.Format.SubSampleX), Convert.ToInt32(mythread.snapcam1.Format.Height / mythread.snapcam1.Format.SubSampleY), PixelFormat.Format24bppRgb)
+            bd = New BitmapData
+            rect = New Rectangle(0, 0, Convert.ToInt32(mythread.snapcam1.Format.Width / mythread.snapcam1.Format.SubSampleX), Convert.ToInt32(mythread.snapcam1.Format.Height / mythread.snapcam1.Format.SubSampleY))
+            bd = bm.LockBits(rect, ImageLockMode.ReadWrite, PixelFormat.Format24bppRgb, bd)
+            System.Runtime.InteropServices.Marshal.Copy(rgbImage, 0, bd.Scan0, Convert.ToInt32((mythread.snapcam1.Format.Width / mythread.snapcam1.Format.SubSampleX) * (mythread.snapcam1.Format.Height / mythread.snapcam1.Format.SubSampleY) * 3))
+            bm.UnlockBits(bd)
+            ' Called after UnlockBits, because the bitmap cannot be rotated or flipped while its
+            ' bits are locked.
+            bm.RotateFlip(RotateFlipType.RotateNoneFlipY)
+        End If
+        If mythread.snapcam1.Format.PixelFormat = LucamPixelFormat.PF_16 Then
+            framesuccess = dll.LucamConvertFrameToRgb48(hCam, rgbImage, rawImage, Convert.ToInt32(mythread.snapcam1.Format.Width / mythread.snapcam1.Format.SubSampleX), Convert.ToInt32(mythread.snapcam1.Format.Height / mythread.snapcam1.Format.SubSampleY), mythread.snapcam1.Format.PixelFormat, conversion)
+            If Not framesuccess Then
+                MessageBox.Show("Error: Cannot convert Raw Image to RGB Image")
+                Exit Sub
+            End If
+            bm = New Bitmap(Convert.ToInt32(mythread.snapcam1.Format.Width / mythread.snapcam1.Format.SubSampleX), Convert.ToInt32(mythread.snapcam1.Format.Height / mythread.snapcam1.Format.SubSampleY), PixelFormat.Format48bppRgb)
+            bd = New BitmapData
+            rect = New Rectangle(0, 0, Convert.ToInt32(mythread.snapcam1.Format.Width / mythread.snapcam1.Format.SubSampleX), Convert.ToInt32(mythread.snapcam1.Format.Height / mythread.snapcam1.Format.SubSampleY))
+            bd = bm.LockBits(rect, ImageLockMode.ReadWrite, PixelFormat.Format48bppRgb, bd)
+            System.Runtime.InteropServices.Marshal.Copy(rgbImage, 0, bd.Scan0, Convert.ToInt32((mythread.snapcam1.Format.Width / mythread.snapcam1.Format.SubSampleX) * (mythread.snapcam1.Format.Height / mythread.snapcam1.Format.SubSampleY) * 3 * 2))
+            bm.UnlockBits(bd)
+            bm.RotateFlip(RotateFlipType.RotateNoneFlipY)
+        End If
+        snapPB.BackgroundImageLayout = ImageLayout.Stretch
+        snapPB.BackgroundImage = bm
+        SaveBtn.Enabled = True
+
+        'convert 2nd cam raw data to RGB and store into pictureBufferNB array
+        If mythread.snapcam2.Format.PixelFormat = LucamPixelFormat.PF_8 Then
+            ' bm is reused. snapPB already holds camera 1's bitmap, so assigning a new one here
+            ' does not change it.
+            framesuccess = dll.LucamConvertFrameToRgb24(hCamCam2, rgbImageCam2, rawImageCam2, Convert.ToInt32(mythread.snapcam2.Format.Width / mythread.snapcam2.Format.SubSampleX), Convert.ToInt32(mythread.snapcam2.Format.Height / mythread.snapcam2.Format.SubSampleY), mythread.snapcam2.Format.PixelFormat, convert2)
+            If Not framesuccess Then
+                MessageBox.Show("Error: Cannot convert second camera Raw Image to RGB Image")
+                Exit Sub
+            End If
+            bm = New Bitmap(Convert.ToInt32(mythread.snapcam2.Format.Width / mythread.snapcam2.Format.SubSampleX), Convert.ToInt32(mythread.snapcam2.Format.Height / mythread.snapcam2.Format.SubSampleY), PixelFormat.Format24bppRgb)
+            bd = New BitmapData
+            rect = New Rectangle(0, 0, Convert.ToInt32(mythread.snapcam2.Format.Width / mythread.snapcam2.Format.SubSampleX), Convert.ToInt32(mythread.snapcam2.Format.Height / mythread.snapcam2.Format.SubSampleY))
+            bd = bm.LockBits(rect, ImageLockMode.ReadWrite, PixelFormat.Format24bppRgb, bd)
+            System.Runtime.InteropServices.Marshal.Copy(rgbImageCam2, 0, bd.Scan0, Convert.ToInt32((mythread.snapcam2.Format.Width / mythread.snapcam2.Format.SubSampleX) * (mythread.snapcam2.Format.Height / mythread.snapcam2.Format.SubSampleY) * 3))
+            bm.UnlockBits(bd)
+            bm.RotateFlip(RotateFlipType.RotateNoneFlipY)
+        End If
+        If mythread.snapcam2.Format.PixelFormat = LucamPixelFormat.PF_16 Then
+            framesuccess = dll.LucamConvertFrameToRgb48(hCamCam2, rgbImageCam2, rawImageCam2, Convert.ToInt32(mythread.snapcam2.Format.Width / mythread.snapcam2.Format.SubSampleX), Convert.ToInt32(mythread.snapcam2.Format.Height / mythread.snapcam2.Format.SubSampleY), mythread.snapcam2.Format.PixelFormat, convert2)
+            If Not framesuccess Then
+                MessageBox.Show("Error: Cannot convert Raw Image to RGB Image")
+                Exit Sub
+            End If
+            bm = New Bitmap(Convert.ToInt32(mythread.snapcam2.Format.Width / mythread.snapcam2.Format.SubSampleX), Convert.ToInt32(mythread.snapcam2.Format.Height / mythread.snapcam2.Format.SubSampleY), PixelFormat.Format48bppRgb)
+            bd = New BitmapData
+            rect = New Rectangle(0, 0, Convert.ToInt32(mythread.snapcam2.Format.Width / mythread.snapcam2.Format.SubSampleX), Convert.ToInt32(mythread.snapcam2.Format.Height / mythread.snapcam2.Format.SubSampleY))
+            bd = bm.LockBits(rect, ImageLockMode.ReadWrite, PixelFormat.Format48bppRgb, bd)
+            System.Runtime.InteropServices.Marshal.Copy(rgbImageCam2, 0, bd.Scan0, Convert.ToInt32((mythread.snapcam2.Format.Width / mythread.snapcam2.Format.SubSampleX) * (mythread.snapcam2.Format.Height / mythread.snapcam2.Format.SubSampleY) * 3 * 2))
+            bm.UnlockBits(bd)
+            bm.RotateFlip(RotateFlipType.RotateNoneFlipY)
+        End If
+        Snap2PB.BackgroundImageLayout = ImageLayout.Stretch
+        Snap2PB.BackgroundImage = bm
+        SaveCam2Btn.Enabled = True
+    End Sub
+
+
+
+
+    ''' <summary>
+    ''' Opens every attached camera with a fixed 320x240 8-bit format, converts each frame and shows
+    ''' the first two. Each camera is closed again after conversion.
+    ''' </summary>
+    Private Sub SyncSnapshotBtn_Click(sender As System.Object, e As System.EventArgs)
+        Dim nCameras As Integer
+        Dim imageSize As Integer
+        Dim hCams() As System.IntPtr
+        Dim formats() As LucamFrameFormat
+        Dim rawImage As Byte()()
+        Dim rgbImage As Byte()()
+        Dim pictureBuffer As LucamSnapshot()
+        Dim bitmaps As Bitmap()
+        nCameras = dll.LucamNumCameras()
+
+        ' Guards the ReDims below, which would otherwise get an upper bound of -1, and the later
+        ' use of bitmaps(0).
+        If nCameras <= 0 Then
+            MessageBox.Show("Error: no camera found")
+            Exit Sub
+        End If
+
+        ReDim hCams(nCameras - 1)
+        ReDim formats(nCameras - 1)
+        ReDim pictureBuffer(nCameras - 1)
+        ReDim rawImage(nCameras - 1)
+        ReDim rgbImage(nCameras - 1)
+        Dim bmData As BitmapData
+        Dim rect As Rectangle
+        ReDim bitmaps(nCameras - 1)
+        'Open all cameras and get their current frame format
+        For camIndex As Integer = 0 To nCameras - 1
+            ' Camera numbers passed to CameraOpen start at 1, so index 0 opens camera 1.
+            hCams(camIndex) = api.CameraOpen(camIndex + 1)
+            formats(camIndex) = api.GetFormat(hCams(camIndex))
+            pictureBuffer(camIndex).Exposure = 20
+            pictureBuffer(camIndex).BufferLastFrame = False
+            pictureBuffer(camIndex).flReserved1 = 0
+            pictureBuffer(camIndex).flReserved2 = 0
+            pictureBuffer(camIndex).Format.FlagsX = 0
+            pictureBuffer(camIndex).Format.FlagsY = 0
+            pictureBuffer(camIndex).Format.PixelFormat = LucamPixelFormat.PF_8
+            pictureBuffer(camIndex).Format.SubSampleX = 1
+            pictureBuffer(camIndex).Format.SubSampleY = 1
+            pictureBuffer(camIndex).Format.Height = 240
+            pictureBuffer(camIndex).Format.Width = 320
+            pictureBuffer(camIndex).Format.X = 0
+            pictureBuffer(camIndex).Format.Y = 0
+            pictureBuffer(camIndex).StrobeDelay = 0
+            pictureBuffer(camIndex).Gain = 1
+            pictureBuffer(camIndex).GainBlue = 1
+            pictureBuffer(camIndex).GainGrn1 = 1
+            pictureBuffer(camIndex).GainGrn2 = 1
+            pictureBuffer(camIndex).GainRed = 1
+            pictureBuffer(camIndex).ShutterType = 0
+            pictureBuffer(camIndex).StrobeFlags = 0
+            pictureBuffer(camIndex).Timeout = 2000
+            pictureBuffer(camIndex).UseHwTrigger = False
+            ' 320*240 = 76800 raw bytes. ReDim takes the upper bound, so the arrays hold 76801 and
+            ' 230401 elements.
+            imageSize = pictureBuffer(camIndex).Format.Width * pictureBuffer(camIndex).Format.Height
+            ReDim rawImage(camIndex)(imageSize)
+            ReDim rgbImage(camIndex)(imageSize * 3)
+        Next camIndex
+        ' Only camera 0 gets the strobe flag, and camera 1 is kept off the hardware trigger. The
+        ' nCameras check stops index 1 being used when only one camera exists.
+        pictureBuffer(0).StrobeDelay = 0
+        pictureBuffer(0).StrobeFlags = 1
+        If nCameras > 1 Then
+            pictureBuffer(1).UseHwTrigger = False
+        End If
+        Try
+        Catch ex As Exception
+            MessageBox.Show("Error:  Cannot enable synchronousSnapshots")
+            Exit Sub
+        End Try
+        Try
+        Catch ex As Exception
+            MessageBox.Show("Error: Cannot take synchronous snapshots" + api.LastErrorString)
+        End Try
+        Try
+        Catch ex As Exception
+            MessageBox.Show("Error: cannot disable synchronous snapshots")
+        End Try
+        Dim conversion As LucamConversion
+        conversion.CorrectionMatrix = LucamCorrectionMatrix.LucamIdentity
+        conversion.DemosaicMethod = LucamDemosaicMethod.BetterMethodGrad
+        For camIndex As Integer = 0 To nCameras - 1
+            imageSize = pictureBuffer(camIndex).Format.Width * pictureBuffer(camIndex).Format.Height
+
+            ' The pixel format 0 passed here must stay in step with the PF_8 set for every camera
+            ' above.
+            LucamConvertFrameToRgb24(hCams(camIndex), rgbImage(camIndex), rawImage(camIndex), pictureBuffer(camIndex).Format.Width, pictureBuffer(camIndex).Format.Height, 0, conversion)
+            bitmaps(camIndex) = New Bitmap(pictureBuffer(camIndex).Format.Width, pictureBuffer(camIndex).Format.Height, PixelFormat.Format24bppRgb)
+            rect = New Rectangle(0, 0, pictureBuffer(camIndex).Format.Width, pictureBuffer(camIndex).Format.Height)
+
+            bmData = bitmaps(camIndex).LockBits(rect, ImageLockMode.ReadWrite, PixelFormat.Format24bppRgb)
+            System.Runtime.InteropServices.Marshal.Copy(rgbImage(camIndex), 0, bmData.Scan0, (pictureBuffer(camIndex).Format.Width * pictureBuffer(camIndex).Format.Height * 3))
+            bitmaps(camIndex).UnlockBits(bmData)
+            bitmaps(camIndex).RotateFlip(RotateFlipType.RotateNoneFlipY)
+
+            ' Closed only after the conversion, which still uses this handle.
+            api.CameraClose(hCams(camIndex))
+        Next camIndex
+
+        snapPB.BackgroundImageLayout = ImageLayout.Stretch
+        ' Safe to index 0 because nCameras is at least 1 here. Cameras after the second are
+        ' converted but not shown.
+        snapPB.BackgroundImage = bitmaps(0)
+        If nCameras > 1 Then
+            Snap2PB.BackgroundImageLayout = ImageLayout.Stretch
+            Snap2PB.BackgroundImage = bitmaps(1)
+        End If
+    End Sub
+
+#End Region
+
+#Region "Scan Available Cameras"
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        Dim enum1 As New enumcams
+        enum1.ShowDialog()
+    End Sub
+    ''' <summary>
+    ''' Runs white balance on the first camera and writes the resulting per-channel gains back to
+    ''' the text boxes. It always uses 8-bit format and a fixed gain of 1.5.
+    ''' </summary>
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Dim sizeImage As Integer
+        Dim snap1 As LucamSnapshot
+        snap1.Exposure = Convert.ToSingle(ExposureTB.Text)
+        snap1.ExposureDelay = Convert.ToSingle(ExposureDelayTB.Text)
+        snap1.BufferLastFrame = False
+        snap1.flReserved1 = 0
+        snap1.flReserved2 = 0
+        snap1.Format.Width = Convert.ToInt32(WidthTB.Text)
+        snap1.Format.Height = Convert.ToInt32(HeightTB.Text)
+        snap1.Format.FlagsX = 0
+        snap1.Format.FlagsY = 0
+        snap1.Format.SubSampleX = Convert.ToInt16(SubTB.Text)
+        snap1.Format.SubSampleY = Convert.ToInt16(SubTB.Text)
+        snap1.Format.X = Convert.ToInt32(XTB.Text)
+        snap1.Format.Y = Convert.ToInt32(YTB.Text)
+        snap1.Format.PixelFormat = LucamPixelFormat.PF_8
+        snap1.Gain = 1.5
+        snap1.GainBlue = 1
+        snap1.GainGrn1 = 1
+        snap1.GainGrn2 = 1
+        snap1.GainRed = 1
+        snap1.ShutterType = 0
+        snap1.StrobeDelay = Convert.ToSingle(StrobeDelayTB.Text)
+        snap1.Timeout = Convert.ToSingle(TimeoutTB.Text)
+        snap1.StrobeFlags = 0
+        If StrobeCB.Checked = True Then
+            snap1.StrobeFlags = 1
+        End If
+        snap1.UseHwTrigger = TriggerCB.Checked
+        sizeImage = (Convert.ToInt32((snap1.Format.Width / snap1.Format.SubSampleX) * (snap1.Format.Height / snap1.Format.SubSampleY)))
+        If snap1.Format.PixelFormat = LucamPixelFormat.PF_16 Then
+            sizeImage = sizeImage * 2
+        End If
+        ReDim rawImage(sizeImage)
+        ' 0 To 3 is inclusive, so this runs four snapshot-and-adjust passes.
+        For i As Integer = 0 To 3 Step 1
+            LucamTakeSnapshot(hCam, snap1, rawImage)
+            LucamAdjustWhiteBalanceFromSnapshot(hCam, snap1, rawImage, 1, 1, 0, 0, snap1.Format.Width, snap1.Format.Height)
+        Next
+
+        ' These are the gains held in snap1 after the last pass.
+        GainRedTB.Text = snap1.GainRed.ToString
+        GainGreen1TB.Text = snap1.GainGrn1.ToString
+        GainGreen2TB.Text = snap1.GainGrn2.ToString
+        GainBlueTB.Text = snap1.GainBlue.ToString
+    End Sub
+#End Region
+
+    ''' <summary>
+    ''' Thread entry point that takes Object so it can run as a ParameterizedThreadStart. The
+    ''' argument must be a videoTD, or the cast throws InvalidCastException.
+    ''' </summary>
+    Public Shared Sub videostart(ByVal ind As Object)
+        Dim hCamera As IntPtr = IntPtr.Zero
+        Dim td As New videoTD(0, 0)
+        td = CType(ind, videoTD)
+        ' The interface is selected before CameraOpen so that the index refers to a camera on that
+        ' interface.
+        dll.LucamSelectExternInterface(td.camInterface)
+        hCamera = api.CameraOpen(td.index)
+        If Not dll.LucamStreamVideoControl(hCamera, LucamStreamMode.StartDisplay, td.window) Then
+            MessageBox.Show("erroe: cannot start video in thread")
+        Else
+            Try
+                ' A timeout of -1 sleeps forever. Only Thread.Interrupt ends the sleep, by raising
+                ' ThreadInterruptedException, which is the path that stops streaming.
+                Thread.Sleep(-1)
+            Catch ex As ThreadInterruptedException
+                dll.LucamStreamVideoControl(hCamera, LucamStreamMode.StopStreaming, td.window)
+            End Try
+        End If
+        ' Reached both when streaming failed to start and after it stops, so the camera is closed
+        ' either way.
+        api.CameraClose(hCamera)
+    End Sub
+
+    Private Sub Button2_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+
+    End Sub
+End Class
+
+#Region "Autoexpose function"
+Partial Public Class snapshot
+
+    ''' <summary>
+    ''' With activate False, flag stays 0, so exposure is written as a plain value and
+    ''' AeMaxIntensity is left unchanged. Returns False after showing a message if either property
+    ''' call throws.
+    ''' </summary>
+    Private Function autoexpose(camera As IntPtr, target As Integer, exposure As Single, maxIntensity As Integer, activate As Boolean) As Boolean
+        Dim flag As LucamPropertyFlag = 0
+        Dim success As Boolean = True
+        If activate Then
+            flag = LucamPropertyFlag.Auto
+        End If
+        Try
+            If flag > 0 Then
+                ' The target argument is what is written as the maximum intensity.
+                api.SetProperty(camera, LucamProperty.AeMaxIntensity, target, flag)
+            End If
+            api.SetProperty(camera, LucamProperty.Exposure, exposure, flag)
+        Catch ex As Exception
+            success = False
+            MessageBox.Show("Error: Cannot set the Auto continuous exposure function on this camera.")
+        End Try
+        Return success
+    End Function
+
+End Class
+
+#End Region
