@@ -513,3 +513,56 @@ Partial Public Class snapshot
 End Class
 
 #End Region
+
+''' <summary>
+''' The two snapshots of DualSnapshotBtn_Click, each taken on its own thread.
+''' </summary>
+Public Class mythread
+    Public cam1, cam2 As IntPtr
+    Public snapcam1, snapcam2 As LucamSnapshot
+    Public tread1, tread2 As Boolean
+    Public rawImageCam1, rawImageCam2 As Byte()
+
+    Public Sub Cam1Snap()
+        Try
+            rawImageCam1 = Snap(cam1, snapcam1)
+        Finally
+            tread1 = True
+        End Try
+    End Sub
+
+    Public Sub Cam2Snap()
+        Try
+            rawImageCam2 = Snap(cam2, snapcam2)
+        Finally
+            tread2 = True
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Takes the camera's snapshot into a buffer sized from its format, also where it fails.
+    ''' </summary>
+    Private Shared Function Snap(ByVal camera As IntPtr, ByRef settings As LucamSnapshot) As Byte()
+        Dim size As Integer = Convert.ToInt32((settings.Format.Width / settings.Format.SubSampleX) * (settings.Format.Height / settings.Format.SubSampleY))
+        If settings.Format.PixelFormat = LucamPixelFormat.PF_16 Then
+            size = size * 2
+        End If
+        Dim buffer(size) As Byte
+        LucamTakeSnapshot(camera, settings, buffer)
+        Return buffer
+    End Function
+End Class
+
+''' <summary>
+''' What snapshot.videostart streams: the camera number on an interface, and the window.
+''' </summary>
+Public Class videoTD
+    Public index As Integer
+    Public camInterface As LucamExternalInterface
+    Public window As IntPtr
+
+    Public Sub New(ByVal index As Integer, ByVal camInterface As LucamExternalInterface)
+        Me.index = index
+        Me.camInterface = camInterface
+    End Sub
+End Class

@@ -1,7 +1,23 @@
 Imports System.Windows.Forms
 
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class snapshot
     Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
 
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  
@@ -1740,4 +1756,40 @@ Partial Class snapshot
         Me.PerformLayout()
 
     End Sub
+    Friend WithEvents UpdateBtn As System.Windows.Forms.Button
+    Friend WithEvents RefreshBtn As System.Windows.Forms.Button
+    Friend WithEvents SaveBtn As System.Windows.Forms.Button
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents ColorCorrectionMatrixCB As System.Windows.Forms.ComboBox
+    Friend WithEvents DemosaicingMethodCB As System.Windows.Forms.ComboBox
+    Friend WithEvents DigitalGainGB As System.Windows.Forms.GroupBox
+    Friend WithEvents GainGB As System.Windows.Forms.GroupBox
+    Friend WithEvents HardwareGB As System.Windows.Forms.GroupBox
+    Friend WithEvents SaveFormatGB As System.Windows.Forms.GroupBox
+    Friend WithEvents TimeoutTB As System.Windows.Forms.TextBox
+    Friend WithEvents ExposureDelayTB As System.Windows.Forms.TextBox
+    Friend WithEvents StrobeDelayTB As System.Windows.Forms.TextBox
+    Friend WithEvents StrobeCB As System.Windows.Forms.CheckBox
+    Friend WithEvents TriggerCB As System.Windows.Forms.CheckBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents Label21 As System.Windows.Forms.Label
 End Class

@@ -13,6 +13,12 @@ Partial Public Class snapshot
     ''' while it is Nothing.
     ''' </summary>
     Private rgbImage As Byte()
+    Private rgbImageCam2 As Byte()
+    ''' <summary>
+    ''' The last snapshots' raw data and its size in bytes, for each camera.
+    ''' </summary>
+    Private rawImage, rawImageCam2 As Byte()
+    Private sizeImage, sizeImageCam2 As Integer
     ''' <summary>
     ''' Set only after a preview starts, and cleared only after it stops without error.
     ''' </summary>
@@ -92,6 +98,73 @@ Partial Public Class snapshot
 
             refreshValue(hCamCam2, Cam2TabPage)
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Without a connection, opens camera number cameraIndex on the interface that InterfaceGB
+    ''' names; with one, closes it. Returns the new handle, IntPtr.Zero for no connection.
+    ''' </summary>
+    Private Function CamConnection(ByVal connectButton As Button, ByVal previewButton As Button, ByVal cameraIndex As Integer, ByVal currentHandle As IntPtr) As IntPtr
+        If currentHandle = IntPtr.Zero Then
+            If GigeRB.Checked Then
+                LucamSelectExternInterface(LucamExternalInterface.External_Interface_Gige)
+            Else
+                LucamSelectExternInterface(LucamExternalInterface.External_Interface_Usb)
+            End If
+            currentHandle = CameraOpen(cameraIndex)
+            If currentHandle = IntPtr.Zero Then
+                MessageBox.Show("Error: Cannot open camera " + cameraIndex.ToString + ". " + LastErrorString())
+                Return IntPtr.Zero
+            End If
+            connectButton.Text = "&Disconnect"
+            previewButton.Enabled = True
+        Else
+            CameraClose(currentHandle)
+            currentHandle = IntPtr.Zero
+            connectButton.Text = "&Connect"
+            previewButton.Enabled = False
+        End If
+        Return currentHandle
+    End Function
+
+    ''' <summary>
+    ''' Shows the camera's exposure, gains and image format on its page (Cam1TabPage or
+    ''' Cam2TabPage); "----" where the camera can't give a value.
+    ''' </summary>
+    Private Sub refreshValue(ByVal camHandle As IntPtr, ByVal tabPage As TabPage)
+        Dim properties() As LucamProperty = {LucamProperty.EXPOSURE, LucamProperty.GAIN, LucamProperty.GAIN_RED, LucamProperty.GAIN_GREEN_B, LucamProperty.GAIN_GREEN_R, LucamProperty.GAIN_BLUE, LucamProperty.DIGITALGAIN, LucamProperty.DIGITAL_RED, LucamProperty.DIGITAL_GREEN, LucamProperty.DIGITAL_BLUE}
+        Dim propertyBoxes() As TextBox = {ExposureTB, GainTB, GainRedTB, GainGreen1TB, GainGreen2TB, GainBlueTB, DigitalGainTB, DigitalRedTB, DigitalGreenTB, DigitalBlueTB}
+        Dim formatBoxes() As TextBox = {XTB, YTB, WidthTB, HeightTB, SubTB}
+        Dim pf8 As RadioButton = Pf8RB
+        Dim pf16 As RadioButton = Pf16RB
+        If tabPage Is Cam2TabPage Then
+            propertyBoxes = {ExposureCam2TB, GainCam2TB, RedGainCam2TB, Green1GainCam2TB, Green2GainCam2TB, BlueGainCam2TB, DigitalGainCam2TB, RedCam2TB, GreenCam2TB, BlueCam2TB}
+            formatBoxes = {XCam2TB, YCam2TB, WidthCam2TB, HeightCam2TB, SubCam2TB}
+            pf8 = Pf8Cam2RB
+            pf16 = Pf16Cam2RB
+        End If
+
+        For i = 0 To properties.Length - 1
+            Try
+                propertyBoxes(i).Text = GetProperty(camHandle, properties(i)).ToString
+            Catch ex As Exception
+                propertyBoxes(i).Text = "----"
+            End Try
+        Next
+
+        Try
+            Dim format As LucamFrameFormat = GetFormat(camHandle)
+            Dim values() As Integer = {format.X, format.Y, format.Width, format.Height, format.SubSampleX}
+            For i = 0 To formatBoxes.Length - 1
+                formatBoxes(i).Text = values(i).ToString
+            Next
+            pf16.Checked = (format.PixelFormat = LucamPixelFormat.PF_16)
+            pf8.Checked = Not pf16.Checked
+        Catch ex As Exception
+            For Each box As TextBox In formatBoxes
+                box.Text = "----"
+            Next
+        End Try
     End Sub
 
     Private Sub Preview(ByVal previewButton As Button, ByVal camHandle As IntPtr)
