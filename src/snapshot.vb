@@ -30,8 +30,8 @@ Partial Public Class snapshot
     ''' </summary>
     Private isCameraPage1Mono As Boolean
     Private isCameraPage2Mono As Boolean
-    Private camera1Callback As LucamRgbPreviewCallback
-    Private camera2Callback As LucamRgbPreviewCallback
+    Private camera1Callback As LucamRgbPreviewCallback = AddressOf Camera1Frame
+    Private camera2Callback As LucamRgbPreviewCallback = AddressOf Camera2Frame
     ''' <summary>
     ''' Returned by LucamAddRgbPreviewCallback and needed to remove the same callback on stop.
     ''' </summary>
@@ -64,6 +64,36 @@ Partial Public Class snapshot
     Friend WithEvents DigitalRedTB As System.Windows.Forms.TextBox
     Friend WithEvents DigitalBlueTB As System.Windows.Forms.TextBox
     Friend WithEvents DigitalGreenTB As System.Windows.Forms.TextBox
+
+    Private Sub ConnectBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ConnectBtn.Click
+        hCam = CamConnection(ConnectBtn, PreviewBtn, Convert.ToInt32(hCamTB.Text), hCam)
+
+        ' check the type of the camera
+        If hCam = IntPtr.Zero = False Then
+            Dim Cam1Type As Single
+            Cam1Type = Lumenera.USB.APi.GetProperty(hCam, LucamProperty.CAMERA_TYPE)
+
+            If Cam1Type = 0 Then
+                'gray scale camera
+                isCameraPage1Mono = True
+                GainRedTB.Enabled = False
+                GainGreen1TB.Enabled = False
+                GainGreen2TB.Enabled = False
+                GainBlueTB.Enabled = False
+                'flip for mono camera
+                Lumenera.USB.APi.SetProperty(hCam, Lumenera.USB.dll.LucamProperty.FLIPPING, LucamFlippingFormat.FLIP_VERTICAL)
+            Else
+                isCameraPage1Mono = False
+                'color camera
+                GainRedTB.Enabled = True
+                GainGreen1TB.Enabled = True
+                GainGreen2TB.Enabled = True
+                GainBlueTB.Enabled = True
+            End If
+
+            refreshValue(hCam, Cam1TabPage)
+        End If
+    End Sub
 
     Private Sub ConnectCam2Btn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ConnectCam2Btn.Click
         ' The current handle is passed in and the result replaces it. IntPtr.Zero afterwards means
@@ -292,14 +322,14 @@ Partial Public Class snapshot
             previewButton.Text = "&Preview"
         End If
     End Sub
-    Private Sub PreviewBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub PreviewBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PreviewBtn.Click
         Preview(PreviewBtn, hCam)
     End Sub
     Private Sub PreviewCam2Btn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PreviewCam2Btn.Click
         Preview(PreviewCam2Btn, hCamCam2)
     End Sub
 
-    Private Sub WhiteBalanceBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub WhiteBalanceBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles WhiteBalanceBtn.Click
         Dim result As Boolean
         Try
             Dim i = 0
@@ -360,14 +390,14 @@ Partial Public Class snapshot
         refreshValue(hCamCam2, Cam2TabPage)
     End Sub
 
-    Private Sub RefreshBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RefreshBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RefreshBtn.Click
         refreshValue(hCam, Cam1TabPage)
     End Sub
     Private Sub RefreshCam2Btn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RefreshCam2Btn.Click
         refreshValue(hCamCam2, Cam2TabPage)
     End Sub
 
-    Private Sub UpdateBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub UpdateBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UpdateBtn.Click
 
         Dim myVideoFormat As LucamFrameFormat
         Dim isEnableAEC As Boolean
@@ -558,6 +588,161 @@ Partial Public Class snapshot
 
     End Sub
 
+    Private Sub UpdateCam2Btn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UpdateCam2Btn.Click
+
+        Dim myVideoFormat As LucamFrameFormat
+        Dim isEnableAEC As Boolean
+        Dim frameRate As Single
+
+        ' The Auto Expose box is camera 2's target: AEC is on where it is 0 or more.
+        Dim target As Integer = Convert.ToInt32(AutoExpCam2TB.Text)
+        isEnableAEC = target >= 0
+
+        If ExposureCam2TB.Text <> "----" Then
+            If autoexpose(hCamCam2, target, Convert.ToSingle(ExposureCam2TB.Text), 255, isEnableAEC) = False Then
+                MessageBox.Show("Error: Cannot write exposure value.")
+            End If
+        Else ' re-enable Exposure BestFit
+            SetProperty(hCamCam2, LucamProperty.EXPOSURE, 0, 0)
+        End If
+
+        If (PixelFormatCam2GB.Enabled Or ImageFormatCam2GB.Enabled) Then
+            myVideoFormat = GetFormat(hCamCam2)
+            frameRate = GetFrameRate(hCamCam2)
+
+            myVideoFormat.Width = 0
+            If WidthCam2TB.Text <> "----" Then
+                myVideoFormat.Width = Convert.ToInt32(WidthCam2TB.Text)
+            End If
+
+            myVideoFormat.Height = 0
+            If HeightCam2TB.Text <> "----" Then
+                myVideoFormat.Height = Convert.ToInt32(HeightCam2TB.Text)
+            End If
+
+            myVideoFormat.X = 0
+            If XCam2TB.Text <> "----" Then
+                myVideoFormat.X = Convert.ToInt32(XCam2TB.Text)
+            End If
+
+            myVideoFormat.Y = 0
+            If YCam2TB.Text <> "----" Then
+                myVideoFormat.Y = Convert.ToInt32(YCam2TB.Text)
+            End If
+
+            myVideoFormat.SubSampleX = 0
+            myVideoFormat.SubSampleY = 0
+            If SubCam2TB.Text <> "----" Then
+                myVideoFormat.SubSampleX = Convert.ToInt16(SubCam2TB.Text)
+                myVideoFormat.SubSampleY = Convert.ToInt16(SubCam2TB.Text)
+            End If
+
+            myVideoFormat.PixelFormat = 0
+            If Pf16Cam2RB.Checked Then
+                myVideoFormat.PixelFormat = LucamPixelFormat.PF_16
+            End If
+
+            Dim result As Boolean
+            result = LucamSetFormat(hCamCam2, myVideoFormat, frameRate)
+            If result = False Then
+                MessageBox.Show("Error: cannot write video format.")
+            End If ' if unable to set video format.
+        End If ' if video format has changed
+        Try
+            If GainCam2TB.Text = "----" Then
+                SetProperty(hCamCam2, LucamProperty.GAIN, 0, LucamPropertyFlag.DEFAULT_FLAG)
+            Else
+                SetProperty(hCamCam2, LucamProperty.GAIN, Convert.ToSingle(GainCam2TB.Text), LucamPropertyFlag.DEFAULT_FLAG)
+            End If
+        Catch ex As Exception
+            MessageBox.Show("Error: Cannot write Gain.")
+        End Try
+        If isCameraPage2Mono = False Then
+            Try
+                If BlueGainCam2TB.Text = "----" Then
+                    SetProperty(hCamCam2, LucamProperty.GAIN_BLUE, 0, LucamPropertyFlag.DEFAULT_FLAG)
+                Else
+                    SetProperty(hCamCam2, LucamProperty.GAIN_BLUE, Convert.ToSingle(BlueGainCam2TB.Text), LucamPropertyFlag.DEFAULT_FLAG)
+                End If
+            Catch ex As Exception
+                MessageBox.Show("Error: Cannot write Blue Gain.")
+            End Try
+
+            Try
+                If Green1GainCam2TB.Text = "----" Then
+                    SetProperty(hCamCam2, LucamProperty.GAIN_GREEN_B, 0, LucamPropertyFlag.DEFAULT_FLAG)
+                Else
+                    SetProperty(hCamCam2, LucamProperty.GAIN_GREEN_B, Convert.ToSingle(Green1GainCam2TB.Text), LucamPropertyFlag.DEFAULT_FLAG)
+                End If
+            Catch ex As Exception
+                MessageBox.Show("Error: Cannot Write green 1  Gain.")
+            End Try
+
+            Try
+                If Green2GainCam2TB.Text = "----" Then
+                    SetProperty(hCamCam2, LucamProperty.GAIN_GREEN_R, 0, LucamPropertyFlag.DEFAULT_FLAG)
+                Else
+                    SetProperty(hCamCam2, LucamProperty.GAIN_GREEN_R, Convert.ToSingle(Green2GainCam2TB.Text), LucamPropertyFlag.DEFAULT_FLAG)
+                End If
+            Catch ex As Exception
+                MessageBox.Show("Error: Cannot write Green 2  Gain.")
+            End Try
+
+            Try
+                If RedGainCam2TB.Text = "----" Then
+                    SetProperty(hCamCam2, LucamProperty.GAIN_RED, 0, LucamPropertyFlag.DEFAULT_FLAG)
+                Else
+                    SetProperty(hCamCam2, LucamProperty.GAIN_RED, Convert.ToSingle(RedGainCam2TB.Text), LucamPropertyFlag.DEFAULT_FLAG)
+                End If
+            Catch ex As Exception
+                MessageBox.Show("Error: Cannot write red Gain.")
+            End Try
+        End If
+
+        Try
+            If DigitalGainCam2TB.Text = "----" Then
+                SetProperty(hCamCam2, LucamProperty.DIGITALGAIN, 0, LucamPropertyFlag.DEFAULT_FLAG)
+            Else
+                SetProperty(hCamCam2, LucamProperty.DIGITALGAIN, Convert.ToSingle(DigitalGainCam2TB.Text), LucamPropertyFlag.DEFAULT_FLAG)
+            End If
+        Catch ex As Exception
+            MessageBox.Show("Error: Cannot write digital gain to camera.")
+        End Try
+
+        Try
+            If RedCam2TB.Text = "----" Then
+                SetProperty(hCamCam2, LucamProperty.DIGITAL_RED, 0, LucamPropertyFlag.DEFAULT_FLAG)
+            Else
+                SetProperty(hCamCam2, LucamProperty.DIGITAL_RED, Convert.ToSingle(RedCam2TB.Text), LucamPropertyFlag.DEFAULT_FLAG)
+            End If
+        Catch ex As Exception
+            MessageBox.Show("Error: Cannot write digital red gain to camera.")
+        End Try
+
+        Try
+            If GreenCam2TB.Text = "----" Then
+                SetProperty(hCamCam2, LucamProperty.DIGITAL_GREEN, 0, LucamPropertyFlag.DEFAULT_FLAG)
+            Else
+                SetProperty(hCamCam2, LucamProperty.DIGITAL_GREEN, Convert.ToSingle(GreenCam2TB.Text), LucamPropertyFlag.DEFAULT_FLAG)
+            End If
+        Catch ex As Exception
+            MessageBox.Show("Error: Cannot write digital green gain to camera.")
+        End Try
+
+        Try
+            If BlueCam2TB.Text = "----" Then
+                SetProperty(hCamCam2, LucamProperty.DIGITAL_BLUE, 0, LucamPropertyFlag.DEFAULT_FLAG)
+            Else
+                SetProperty(hCamCam2, LucamProperty.DIGITAL_BLUE, Convert.ToSingle(BlueCam2TB.Text), LucamPropertyFlag.DEFAULT_FLAG)
+            End If
+        Catch ex As Exception
+            MessageBox.Show("Error: Cannot write digital blue gain to camera.")
+        End Try
+
+        refreshValue(hCamCam2, Cam2TabPage)
+
+    End Sub
+
     Private Sub SaveBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim dlgFileName As New SaveFileDialog
         ' open a Save dialog
@@ -621,7 +806,25 @@ Partial Public Class snapshot
 
     End Sub
 
-    Private Sub TimeoutTB_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TestAutoExposureBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TestAutoExposureBtn.Click
+        autoexpose(hCam, Convert.ToInt32(TargetUD.Value), Convert.ToSingle(ExposureTB.Text), Convert.ToInt32(TargetUD.Maximum), AECEnableCB.Checked)
+        refreshValue(hCam, Cam1TabPage)
+    End Sub
+
+    ''' <summary>
+    ''' Preview callbacks: they come on the camera's thread, so the count is shown through BeginInvoke.
+    ''' </summary>
+    Private Sub Camera1Frame(ByVal context As IntPtr, ByVal frame As Byte(), ByVal width As Integer, ByVal height As Integer)
+        camera1FrameCounter += 1
+        TBCamera1FrameCounter.BeginInvoke(New MethodInvoker(Sub() TBCamera1FrameCounter.Text = camera1FrameCounter.ToString))
+    End Sub
+
+    Private Sub Camera2Frame(ByVal context As IntPtr, ByVal frame As Byte(), ByVal width As Integer, ByVal height As Integer)
+        camera2FrameCounter += 1
+        TBCamera2FrameCounter.BeginInvoke(New MethodInvoker(Sub() TBCamera2FrameCounter.Text = camera2FrameCounter.ToString))
+    End Sub
+
+    Private Sub TimeoutTB_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimeoutTB.TextChanged
 
     End Sub
 
@@ -629,7 +832,7 @@ Partial Public Class snapshot
 
     End Sub
 
-    Private Sub Label26_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Label26_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label26.Click
 
     End Sub
 End Class

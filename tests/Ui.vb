@@ -17,8 +17,13 @@ Module Ui
         Return False
     End Function
 
-    ''' <summary>A new main form, shown.</summary>
+    Private opened As Integer
+
+    ''' <summary>A new main form, shown, with new stand-in cameras: the stand-in makes them anew
+    ''' when LUCAM_STUB_CAMERAS changes, and a space more or less is such a change.</summary>
     Function Open() As snapshot
+        opened += 1
+        Environment.SetEnvironmentVariable("LUCAM_STUB_CAMERAS", "usb-colour," + Space(opened Mod 2) + "usb-mono")
         Dim form As New snapshot
         form.Show()
         Application.DoEvents()
