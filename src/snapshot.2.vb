@@ -7,7 +7,7 @@ Partial Public Class snapshot
 #Region "Snapshot Code"
 
     'This is the dual camera demo snapshot.
-    Private Sub DualSnapshotBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub DualSnapshotBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SnapshotBtn.Click, SnapshotCam2Btn.Click
         Dim conversion As LucamConversion
         Dim convert2 As LucamConversion
         Dim bd As BitmapData
@@ -279,7 +279,7 @@ Partial Public Class snapshot
     ''' Opens every attached camera with a fixed 320x240 8-bit format, converts each frame and shows
     ''' the first two. Each camera is closed again after conversion.
     ''' </summary>
-    Private Sub SyncSnapshotBtn_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub SyncSnapshotBtn_Click(sender As System.Object, e As System.EventArgs) Handles SyncSnapshotBtn.Click
         Dim nCameras As Integer
         Dim imageSize As Integer
         Dim hCams() As System.IntPtr
@@ -346,16 +346,20 @@ Partial Public Class snapshot
         If nCameras > 1 Then
             pictureBuffer(1).UseHwTrigger = False
         End If
+        Dim syncSnapshots As IntPtr
         Try
+            syncSnapshots = api.EnableSynchronousSnapshots(nCameras, hCams, pictureBuffer)
         Catch ex As Exception
             MessageBox.Show("Error:  Cannot enable synchronousSnapshots")
             Exit Sub
         End Try
         Try
+            api.TakeSynchronousSnapshots(syncSnapshots, rawImage)
         Catch ex As Exception
             MessageBox.Show("Error: Cannot take synchronous snapshots" + api.LastErrorString)
         End Try
         Try
+            api.DisableSynchronousSnapshots(syncSnapshots)
         Catch ex As Exception
             MessageBox.Show("Error: cannot disable synchronous snapshots")
         End Try
@@ -401,7 +405,7 @@ Partial Public Class snapshot
     ''' Runs white balance on the first camera and writes the resulting per-channel gains back to
     ''' the text boxes. It always uses 8-bit format and a fixed gain of 1.5.
     ''' </summary>
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Dim sizeImage As Integer
         Dim snap1 As LucamSnapshot
         snap1.Exposure = Convert.ToSingle(ExposureTB.Text)

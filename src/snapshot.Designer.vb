@@ -38,6 +38,8 @@ Partial Class snapshot
         Me.Label25 = New System.Windows.Forms.Label()
         Me.Label27 = New System.Windows.Forms.Label()
         Me.Button1 = New System.Windows.Forms.Button()
+        Me.SyncSnapshotBtn = New System.Windows.Forms.Button()
+        Me.Button2 = New System.Windows.Forms.Button()
         Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
         Me.TBCamera1FrameCounter = New System.Windows.Forms.TextBox()
         Me.TBCamera2FrameCounter = New System.Windows.Forms.TextBox()
@@ -325,6 +327,26 @@ Partial Class snapshot
         Me.Button1.Text = "Enum Cameras"
         Me.ToolTip1.SetToolTip(Me.Button1, "Button to test the different way to enumerate connected camera information.")
         Me.Button1.UseVisualStyleBackColor = True
+        '
+        'SyncSnapshotBtn
+        '
+        Me.SyncSnapshotBtn.Location = New System.Drawing.Point(217, 16)
+        Me.SyncSnapshotBtn.Name = "SyncSnapshotBtn"
+        Me.SyncSnapshotBtn.Size = New System.Drawing.Size(85, 23)
+        Me.SyncSnapshotBtn.TabIndex = 3
+        Me.SyncSnapshotBtn.Text = "Sync Snapshot"
+        Me.ToolTip1.SetToolTip(Me.SyncSnapshotBtn, "Takes a synchronous snapshot with every camera.")
+        Me.SyncSnapshotBtn.UseVisualStyleBackColor = True
+        '
+        'Button2
+        '
+        Me.Button2.Location = New System.Drawing.Point(308, 16)
+        Me.Button2.Name = "Button2"
+        Me.Button2.Size = New System.Drawing.Size(85, 23)
+        Me.Button2.TabIndex = 4
+        Me.Button2.Text = "Snapshot WB"
+        Me.ToolTip1.SetToolTip(Me.Button2, "White-balances camera 1's gains from its snapshots.")
+        Me.Button2.UseVisualStyleBackColor = True
         '
         'TBCamera1FrameCounter
         '
@@ -1696,6 +1718,8 @@ Partial Class snapshot
         Me.Controls.Add(Me.TBCamera2FrameCounter)
         Me.Controls.Add(Me.TBCamera1FrameCounter)
         Me.Controls.Add(Me.Button1)
+        Me.Controls.Add(Me.SyncSnapshotBtn)
+        Me.Controls.Add(Me.Button2)
         Me.Controls.Add(Me.Label27)
         Me.Controls.Add(Me.TabControl1)
         Me.Controls.Add(Me.Label23)
@@ -1792,4 +1816,6 @@ Partial Class snapshot
     Friend WithEvents Label19 As System.Windows.Forms.Label
     Friend WithEvents Label20 As System.Windows.Forms.Label
     Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents SyncSnapshotBtn As System.Windows.Forms.Button
+    Friend WithEvents Button2 As System.Windows.Forms.Button
 End Class

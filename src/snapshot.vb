@@ -743,7 +743,7 @@ Partial Public Class snapshot
 
     End Sub
 
-    Private Sub SaveBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub SaveBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveBtn.Click
         Dim dlgFileName As New SaveFileDialog
         ' open a Save dialog
         ' this will allow users to specify the name for the file HERE
@@ -804,6 +804,46 @@ Partial Public Class snapshot
 
         End If
 
+    End Sub
+
+    Private Sub SaveCam2Btn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveCam2Btn.Click
+        Dim dlgFileName As New SaveFileDialog
+        If IsNothing(rgbImageCam2) Then
+        Else
+            dlgFileName = New SaveFileDialog
+            dlgFileName.InitialDirectory = "My Documents\My Pictures"
+            dlgFileName.SupportMultiDottedExtensions = True
+            dlgFileName.FileName = FileNameCam2TB.Text
+
+            dlgFileName.Filter = "Image Files(*.TIFF;*.RAW)|*.TIFF;*.RAW|All files (*.*)|*.*"
+            If Pf8Cam2RB.Checked Then
+                dlgFileName.Filter = "Image Files(*.BMP;*.JPG;*.TIFF;*.RAW)|*.BMP;*.JPG;*.TIFF;*.RAW"
+            End If
+            dlgFileName.AddExtension = True
+
+            dlgFileName.ShowDialog()
+
+            Dim result As Boolean
+            If Pf8Cam2RB.Checked Then
+                Dim savedFilePath As String
+                savedFilePath = dlgFileName.FileName
+                FileNameCam2TB.Text = savedFilePath
+
+                result = Lumenera.USB.dll.LucamSaveImageEx(hCamCam2, Convert.ToInt32(Val(WidthCam2TB.Text) / Val(SubCam2TB.Text)), Convert.ToInt32(Val(HeightCam2TB.Text) / Val(SubCam2TB.Text)), LucamPixelFormat.PF_24, rgbImageCam2, savedFilePath)
+                If result = False Then
+                    MessageBox.Show("Error: Cannot save image.")
+                End If
+            Else
+                Dim savedFilePath As String
+                savedFilePath = dlgFileName.FileName
+                FileNameCam2TB.Text = savedFilePath
+
+                result = Lumenera.USB.dll.LucamSaveImageEx(hCamCam2, Convert.ToInt32(Val(WidthCam2TB.Text) / Val(SubCam2TB.Text)), Convert.ToInt32(Val(HeightCam2TB.Text) / Val(SubCam2TB.Text)), LucamPixelFormat.PF_48, rgbImageCam2, savedFilePath)
+                If result = False Then
+                    MessageBox.Show("Error: Cannot save image.")
+                End If
+            End If
+        End If
     End Sub
 
     Private Sub TestAutoExposureBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TestAutoExposureBtn.Click
