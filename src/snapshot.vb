@@ -26,7 +26,7 @@ Partial Public Class snapshot
     Private previewingCam2 As Boolean
     ''' <summary>
     ''' These flags decide whether colour gains are written and white balance is offered. Camera 2's
-    ''' flag is set on connect from CAMERA_TYPE.
+    ''' flag, like camera 1's, is set on connect from CAMERA_TYPE.
     ''' </summary>
     Private isCameraPage1Mono As Boolean
     Private isCameraPage2Mono As Boolean

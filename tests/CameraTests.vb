@@ -1,5 +1,3 @@
-Imports Lumenera.USB
-
 ''' <summary>Connection, refresh, update, auto exposure, preview, white balance and the camera list.</summary>
 Public Class CameraTests
     <Fact>

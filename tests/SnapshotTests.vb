@@ -1,6 +1,3 @@
-Imports System.Threading
-Imports Lumenera.USB
-
 ''' <summary>Dual, synchronous and white-balancing snapshots, saving, and the video thread.</summary>
 Public Class SnapshotTests
     ''' <summary>Connects both cameras and fills the snapshot boxes that the cameras don't.</summary>

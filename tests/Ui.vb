@@ -1,6 +1,3 @@
-Imports System.Reflection
-Imports System.Threading
-
 ' The tests share the stand-in cameras and the display: one at a time.
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 

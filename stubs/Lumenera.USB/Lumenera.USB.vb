@@ -128,6 +128,7 @@ Namespace Lumenera.USB
                 Sim.StopStream(c)
             ElseIf c.Stream Is Nothing Then
                 c.Target = Control.FromHandle(window)
+                c.Streaming = True
                 c.Stream = New Thread(Sub() Sim.StreamLoop(c))
                 c.Stream.IsBackground = True
                 c.Stream.Start()
@@ -386,7 +387,7 @@ Namespace Lumenera.USB
             Public Callbacks As New Dictionary(Of Integer, KeyValuePair(Of dll.LucamRgbPreviewCallback, IntPtr))
             Public NextCallback As Integer
             Public Stream As Thread
-            Public Streaming As Boolean = True
+            Public Streaming As Boolean
             Public Target As Control
             Public SyncCameras As IntPtr()
             Public SyncSettings As dll.LucamSnapshot()
@@ -611,7 +612,6 @@ Namespace Lumenera.USB
             c.Streaming = False
             If c.Stream IsNot Nothing AndAlso c.Stream IsNot Thread.CurrentThread Then c.Stream.Join()
             c.Stream = Nothing
-            c.Streaming = True
         End Sub
     End Module
 End Namespace
