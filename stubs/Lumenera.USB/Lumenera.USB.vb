@@ -22,6 +22,7 @@ Namespace Lumenera.USB
             FLIPPING
             CAMERA_TYPE
             AeMaxIntensity
+            AeTarget
         End Enum
 
         Public Enum LucamPropertyFlag
@@ -191,10 +192,12 @@ Namespace Lumenera.USB
         End Function
 
         ''' <summary>Sets the snapshot's analog colour gains from its raw data so that the region's means
-        ''' come out red = redOverGreen * green and blue = blueOverGreen * green.</summary>
+        ''' come out red = redOverGreen * green and blue = blueOverGreen * green. The region is in the
+        ''' snapshot image's own (subsampled) pixels.</summary>
         Public Shared Function LucamAdjustWhiteBalanceFromSnapshot(ByVal hCamera As IntPtr, ByRef snapshot As LucamSnapshot, ByVal raw As Byte(), ByVal redOverGreen As Single, ByVal blueOverGreen As Single, ByVal x As Integer, ByVal y As Integer, ByVal width As Integer, ByVal height As Integer) As Boolean
             Dim c As Sim.Connection = Sim.Find(hCamera)
             If c Is Nothing OrElse c.Cam.Mono OrElse Not Sim.Valid(snapshot.Format) Then Return Sim.Fail("no colour camera or invalid format")
+            If x < 0 OrElse y < 0 OrElse x + width > snapshot.Format.Width \ snapshot.Format.SubSampleX OrElse y + height > snapshot.Format.Height \ snapshot.Format.SubSampleY Then Return Sim.Fail("region outside the image")
             Dim m As Single() = Sim.ChannelMeans(raw, snapshot.Format, x, y, width, height)
             If m Is Nothing Then Return Sim.Fail("empty region or short data")
             Dim green As Single = (m(1) + m(2)) / 2
@@ -288,7 +291,7 @@ Namespace Lumenera.USB
         End Function
 
         ''' <summary>EXPOSURE with the Auto flag makes the camera choose the exposure that brings the
-        ''' frame's mean to AeMaxIntensity.</summary>
+        ''' frame's mean to AeTarget, at most AeMaxIntensity.</summary>
         Public Shared Sub SetProperty(ByVal hCamera As IntPtr, ByVal prop As dll.LucamProperty, ByVal value As Single, Optional ByVal flags As dll.LucamPropertyFlag = dll.LucamPropertyFlag.DEFAULT_FLAG)
             Dim cam As Sim.Camera = Sim.Need(hCamera).Cam
             If prop = dll.LucamProperty.CAMERA_TYPE OrElse value < 0 Then Sim.Raise("cannot set " + prop.ToString() + " to " + value.ToString())
@@ -300,7 +303,7 @@ Namespace Lumenera.USB
                         Dim frame As Byte() = Sim.VideoFrame(cam)
                         Dim m As Single() = Sim.ChannelMeans(frame, cam.Format, 0, 0, cam.Format.Width, cam.Format.Height)
                         If m Is Nothing Then Exit For
-                        cam.Props(prop) *= cam.Props(dll.LucamProperty.AeMaxIntensity) / (m(4) * 255)
+                        cam.Props(prop) *= Math.Min(cam.Props(dll.LucamProperty.AeTarget), cam.Props(dll.LucamProperty.AeMaxIntensity)) / (m(4) * 255)
                     Next
                 End If
             End SyncLock
@@ -419,7 +422,8 @@ Namespace Lumenera.USB
                 cam.Props(dll.LucamProperty.EXPOSURE) = 10
                 cam.Props(dll.LucamProperty.FLIPPING) = 0
                 cam.Props(dll.LucamProperty.CAMERA_TYPE) = If(cam.Mono, 0, 1)
-                cam.Props(dll.LucamProperty.AeMaxIntensity) = 128
+                cam.Props(dll.LucamProperty.AeMaxIntensity) = 255
+                cam.Props(dll.LucamProperty.AeTarget) = 128
                 cameras.Add(cam)
             Next
             Return cameras
