@@ -769,8 +769,8 @@ Partial Public Class snapshot
             End If
             dlgFileName.AddExtension = True
 
-            ' open the dialog
-            dlgFileName.ShowDialog()
+            ' open the dialog; a cancelled dialog saves nothing
+            If dlgFileName.ShowDialog() <> DialogResult.OK Then Exit Sub
 
             ' After the user has selected the file name
             Dim result As Boolean
@@ -821,7 +821,7 @@ Partial Public Class snapshot
             End If
             dlgFileName.AddExtension = True
 
-            dlgFileName.ShowDialog()
+            If dlgFileName.ShowDialog() <> DialogResult.OK Then Exit Sub
 
             Dim result As Boolean
             If Pf8Cam2RB.Checked Then

@@ -54,20 +54,32 @@ Public Class SnapshotTests
             form.WidthCam2TB.Text = "320"
             Click(form.SnapshotBtn)
             form.fileNameTB.Text = Path.Combine(folder, "cam1.bmp")
-            Assert.DoesNotContain("Error", Click(form.SaveBtn))
+            Assert.DoesNotContain("Error", Click(form.SaveBtn, AddressOf Accept))
             form.FileNameCam2TB.Text = Path.Combine(folder, "cam2.tiff")
-            Assert.DoesNotContain("Error", Click(form.SaveCam2Btn))
+            Assert.DoesNotContain("Error", Click(form.SaveCam2Btn, AddressOf Accept))
             Using cam1 As Image = Image.FromFile(Path.Combine(folder, "cam1.bmp")), cam2 As Image = Image.FromFile(Path.Combine(folder, "cam2.tiff"))
                 Assert.Equal(New Size(640, 480), cam1.Size)
                 Assert.Equal(New Size(320, 480), cam2.Size)
             End Using
             form.FileNameCam2TB.Text = Path.Combine(folder, "cam2.raw")
-            Click(form.SaveCam2Btn)
+            Click(form.SaveCam2Btn, AddressOf Accept)
             Assert.Equal(320 * 480 * 3, New FileInfo(Path.Combine(folder, "cam2.raw")).Length)
+            ' A cancelled dialog writes nothing.
+            form.fileNameTB.Text = Path.Combine(folder, "cancelled.bmp")
+            Click(form.SaveBtn)
+            Assert.False(File.Exists(Path.Combine(folder, "cancelled.bmp")))
             form.Close()
         Finally
             Directory.Delete(folder, True)
         End Try
+    End Sub
+
+    ''' <summary>Clicks the save dialog's Save button.</summary>
+    Private Shared Sub Accept(ByVal control As Control)
+        If TypeOf control Is Button AndAlso control.Text.Replace("&", "") = "Save" Then CType(control, Button).PerformClick()
+        For Each child As Control In control.Controls
+            Accept(child)
+        Next
     End Sub
 
     <Fact>
