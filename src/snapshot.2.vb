@@ -492,8 +492,8 @@ Partial Public Class snapshot
 
     ''' <summary>
     ''' With activate False, flag stays 0, so exposure is written as a plain value and
-    ''' AeMaxIntensity is left unchanged. Returns False after showing a message if either property
-    ''' call throws.
+    ''' AeTarget and AeMaxIntensity are left unchanged. Returns False after showing a message if
+    ''' any property call throws.
     ''' </summary>
     Private Function autoexpose(camera As IntPtr, target As Integer, exposure As Single, maxIntensity As Integer, activate As Boolean) As Boolean
         Dim flag As LucamPropertyFlag = 0
@@ -503,8 +503,8 @@ Partial Public Class snapshot
         End If
         Try
             If flag > 0 Then
-                ' The target argument is what is written as the maximum intensity.
-                api.SetProperty(camera, LucamProperty.AeMaxIntensity, target, flag)
+                api.SetProperty(camera, LucamProperty.AeTarget, target, flag)
+                api.SetProperty(camera, LucamProperty.AeMaxIntensity, maxIntensity, flag)
             End If
             api.SetProperty(camera, LucamProperty.Exposure, exposure, flag)
         Catch ex As Exception

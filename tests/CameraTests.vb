@@ -92,6 +92,7 @@ Public Class CameraTests
         form.AECEnableCB.Checked = True
         form.TargetUD.Value = 160
         Click(form.TestAutoExposureBtn)
+        Assert.Equal(255.0F, api.GetProperty(form.hCam, dll.LucamProperty.AeMaxIntensity))
         Dim bright As Single = Single.Parse(form.ExposureTB.Text)
         form.TargetUD.Value = 80
         Click(form.TestAutoExposureBtn)
