@@ -101,6 +101,10 @@ Public Class SnapshotTests
         Assert.InRange(Single.Parse(form.GainBlueTB.Text), 1.42, 1.49)
         Assert.InRange(Single.Parse(form.GainGreen1TB.Text), 0.98, 1.02)
         Assert.InRange(Single.Parse(form.GainGreen2TB.Text), 0.98, 1.02)
+        ' A subsampled snapshot is balanced over its own, smaller image.
+        form.SubTB.Text = "2"
+        Assert.Equal("", Click(form.Button2))
+        Assert.InRange(Single.Parse(form.GainBlueTB.Text), 1.42, 1.49)
         form.Close()
     End Sub
 
