@@ -233,6 +233,7 @@ Partial Public Class snapshot
             bm.RotateFlip(RotateFlipType.RotateNoneFlipY)
         End If
         snapPB.BackgroundImageLayout = ImageLayout.Stretch
+        If snapPB.BackgroundImage IsNot Nothing Then snapPB.BackgroundImage.Dispose()
         snapPB.BackgroundImage = bm
         SaveBtn.Enabled = True
 
@@ -268,6 +269,7 @@ Partial Public Class snapshot
             bm.RotateFlip(RotateFlipType.RotateNoneFlipY)
         End If
         Snap2PB.BackgroundImageLayout = ImageLayout.Stretch
+        If Snap2PB.BackgroundImage IsNot Nothing Then Snap2PB.BackgroundImage.Dispose()
         Snap2PB.BackgroundImage = bm
         SaveCam2Btn.Enabled = True
     End Sub

@@ -213,10 +213,10 @@ Partial Public Class snapshot
                 ' will allocate the display window and start streaming
                 isPreview = LucamStreamVideoControl(camHandle, LucamStreamMode.START_DISPLAY, PreviewPanel.Handle)
                 ' UpdateBtn_Click writes the video format only while one of these group boxes is
-                ' enabled, so disabling them here keeps format changes from being sent during
-                ' camera 1 preview.
-                ImageFormatGB.Enabled = False
-                PixelFormatGB.Enabled = False
+                ' enabled, so disabling them while preview runs keeps format changes from being
+                ' sent during camera 1 preview.
+                ImageFormatGB.Enabled = Not isPreview
+                PixelFormatGB.Enabled = Not isPreview
             End If
             If previewButton.Name = "PreviewCam2Btn" Then
                 camera2FrameCounter = 0
@@ -231,6 +231,8 @@ Partial Public Class snapshot
             ' Returns before the flags and caption change, so the form still treats the camera as
             ' not previewing.
             If isPreview = False Then
+                ' The callback added above is removed, so a later start does not add a second one.
+                LucamRemoveRgbPreviewCallback(camHandle, If(previewButton.Name = "PreviewBtn", camera1CallbackHandle, camera2CallbackHandle))
                 MessageBox.Show("Error: Cannot start video Preview")
                 Exit Sub
             End If
