@@ -14,108 +14,108 @@ Partial Public Class snapshot
         Dim bm As Bitmap
         Dim rect As Rectangle
         Dim framesuccess As Boolean
-        Dim mythread As New mythread
+        Dim dualSnapshot As New DualSnapshotThreads
         ' These start False because the wait loop after the threads start exits only once both are
         ' True.
-        mythread.tread1 = False
-        mythread.tread2 = False
+        dualSnapshot.cam1Done = False
+        dualSnapshot.cam2Done = False
 
-        mythread.cam1 = hCam
-        mythread.cam2 = hCamCam2
+        dualSnapshot.cam1 = hCam
+        dualSnapshot.cam2 = hCamCam2
 
-        mythread.snapcam1.BufferLastFrame = False
+        dualSnapshot.snapcam1.BufferLastFrame = False
         ' Every text box is parsed here on the UI thread, so empty or non-numeric text throws a
         ' FormatException before any thread or camera call starts.
-        mythread.snapcam1.Exposure = Convert.ToSingle(ExposureTB.Text)
-        mythread.snapcam1.ExposureDelay = Convert.ToSingle(ExposureDelayTB.Text)
-        mythread.snapcam1.Format.FlagsX = 0
-        mythread.snapcam1.Format.FlagsY = 0
-        mythread.snapcam1.Format.Height = Convert.ToInt32(HeightTB.Text)
+        dualSnapshot.snapcam1.Exposure = Convert.ToSingle(ExposureTB.Text)
+        dualSnapshot.snapcam1.ExposureDelay = Convert.ToSingle(ExposureDelayTB.Text)
+        dualSnapshot.snapcam1.Format.FlagsX = 0
+        dualSnapshot.snapcam1.Format.FlagsY = 0
+        dualSnapshot.snapcam1.Format.Height = Convert.ToInt32(HeightTB.Text)
         ' 0 and 1 must stay equal to PF_8 and PF_16, because only those two values reach the
         ' conversion branches below.
-        mythread.snapcam1.Format.PixelFormat = 0
+        dualSnapshot.snapcam1.Format.PixelFormat = 0
 
         If Pf16RB.Checked = True Then
-            mythread.snapcam1.Format.PixelFormat = 1
+            dualSnapshot.snapcam1.Format.PixelFormat = 1
         End If
 
         ' One text box feeds both axes, so subsampling is always the same in X and Y.
-        mythread.snapcam1.Format.SubSampleX = Convert.ToInt16(SubTB.Text)
-        mythread.snapcam1.Format.SubSampleY = Convert.ToInt16(SubTB.Text)
-        mythread.snapcam1.Format.Width = Convert.ToInt32(WidthTB.Text)
-        mythread.snapcam1.Format.X = Convert.ToInt32(XTB.Text)
-        mythread.snapcam1.Format.Y = Convert.ToInt32(YTB.Text)
-        mythread.snapcam1.Gain = Convert.ToSingle(GainTB.Text)
-        mythread.snapcam1.GainBlue = Convert.ToSingle(GainBlueTB.Text)
-        mythread.snapcam1.GainGrn1 = Convert.ToSingle(GainGreen1TB.Text)
-        mythread.snapcam1.GainGrn2 = Convert.ToSingle(GainGreen2TB.Text)
-        mythread.snapcam1.GainRed = Convert.ToSingle(GainRedTB.Text)
-        mythread.snapcam1.ShutterType = 0
-        mythread.snapcam1.StrobeDelay = Convert.ToSingle(StrobeDelayTB.Text)
-        mythread.snapcam1.StrobeFlags = 0
+        dualSnapshot.snapcam1.Format.SubSampleX = Convert.ToInt16(SubTB.Text)
+        dualSnapshot.snapcam1.Format.SubSampleY = Convert.ToInt16(SubTB.Text)
+        dualSnapshot.snapcam1.Format.Width = Convert.ToInt32(WidthTB.Text)
+        dualSnapshot.snapcam1.Format.X = Convert.ToInt32(XTB.Text)
+        dualSnapshot.snapcam1.Format.Y = Convert.ToInt32(YTB.Text)
+        dualSnapshot.snapcam1.Gain = Convert.ToSingle(GainTB.Text)
+        dualSnapshot.snapcam1.GainBlue = Convert.ToSingle(GainBlueTB.Text)
+        dualSnapshot.snapcam1.GainGrn1 = Convert.ToSingle(GainGreen1TB.Text)
+        dualSnapshot.snapcam1.GainGrn2 = Convert.ToSingle(GainGreen2TB.Text)
+        dualSnapshot.snapcam1.GainRed = Convert.ToSingle(GainRedTB.Text)
+        dualSnapshot.snapcam1.ShutterType = 0
+        dualSnapshot.snapcam1.StrobeDelay = Convert.ToSingle(StrobeDelayTB.Text)
+        dualSnapshot.snapcam1.StrobeFlags = 0
         If StrobeCB.Checked = True Then
-            mythread.snapcam1.StrobeFlags = 1
+            dualSnapshot.snapcam1.StrobeFlags = 1
         End If
-        mythread.snapcam1.Timeout = Convert.ToSingle(TimeoutTB.Text)
-        mythread.snapcam1.UseHwTrigger = False
+        dualSnapshot.snapcam1.Timeout = Convert.ToSingle(TimeoutTB.Text)
+        dualSnapshot.snapcam1.UseHwTrigger = False
         If TriggerCB.Checked = True Then
-            mythread.snapcam1.UseHwTrigger = True
+            dualSnapshot.snapcam1.UseHwTrigger = True
         End If
 
-        mythread.snapcam2.BufferLastFrame = False
-        mythread.snapcam2.Exposure = Convert.ToSingle(ExposureCam2TB.Text)
-        mythread.snapcam2.ExposureDelay = Convert.ToSingle(ExposureDelayCam2TB.Text)
-        mythread.snapcam2.Format.FlagsX = 0
-        mythread.snapcam2.Format.FlagsY = 0
-        mythread.snapcam2.Format.Height = Convert.ToInt32(HeightCam2TB.Text)
-        mythread.snapcam2.Format.PixelFormat = 0
+        dualSnapshot.snapcam2.BufferLastFrame = False
+        dualSnapshot.snapcam2.Exposure = Convert.ToSingle(ExposureCam2TB.Text)
+        dualSnapshot.snapcam2.ExposureDelay = Convert.ToSingle(ExposureDelayCam2TB.Text)
+        dualSnapshot.snapcam2.Format.FlagsX = 0
+        dualSnapshot.snapcam2.Format.FlagsY = 0
+        dualSnapshot.snapcam2.Format.Height = Convert.ToInt32(HeightCam2TB.Text)
+        dualSnapshot.snapcam2.Format.PixelFormat = 0
 
         If Pf16Cam2RB.Checked = True Then
-            mythread.snapcam2.Format.PixelFormat = 1
+            dualSnapshot.snapcam2.Format.PixelFormat = 1
         End If
 
-        mythread.snapcam2.Format.SubSampleX = Convert.ToInt16(SubCam2TB.Text)
-        mythread.snapcam2.Format.SubSampleY = Convert.ToInt16(SubCam2TB.Text)
-        mythread.snapcam2.Format.Width = Convert.ToInt32(WidthCam2TB.Text)
-        mythread.snapcam2.Format.X = Convert.ToInt32(XCam2TB.Text)
-        mythread.snapcam2.Format.Y = Convert.ToInt32(YCam2TB.Text)
-        mythread.snapcam2.Gain = Convert.ToSingle(GainCam2TB.Text)
-        mythread.snapcam2.GainBlue = Convert.ToSingle(BlueGainCam2TB.Text)
-        mythread.snapcam2.GainGrn1 = Convert.ToSingle(Green1GainCam2TB.Text)
-        mythread.snapcam2.GainGrn2 = Convert.ToSingle(Green2GainCam2TB.Text)
-        mythread.snapcam2.GainRed = Convert.ToSingle(RedGainCam2TB.Text)
-        mythread.snapcam2.ShutterType = 0
-        mythread.snapcam2.StrobeDelay = Convert.ToSingle(StrobeDelayCam2TB.Text)
-        mythread.snapcam2.StrobeFlags = 0
+        dualSnapshot.snapcam2.Format.SubSampleX = Convert.ToInt16(SubCam2TB.Text)
+        dualSnapshot.snapcam2.Format.SubSampleY = Convert.ToInt16(SubCam2TB.Text)
+        dualSnapshot.snapcam2.Format.Width = Convert.ToInt32(WidthCam2TB.Text)
+        dualSnapshot.snapcam2.Format.X = Convert.ToInt32(XCam2TB.Text)
+        dualSnapshot.snapcam2.Format.Y = Convert.ToInt32(YCam2TB.Text)
+        dualSnapshot.snapcam2.Gain = Convert.ToSingle(GainCam2TB.Text)
+        dualSnapshot.snapcam2.GainBlue = Convert.ToSingle(BlueGainCam2TB.Text)
+        dualSnapshot.snapcam2.GainGrn1 = Convert.ToSingle(Green1GainCam2TB.Text)
+        dualSnapshot.snapcam2.GainGrn2 = Convert.ToSingle(Green2GainCam2TB.Text)
+        dualSnapshot.snapcam2.GainRed = Convert.ToSingle(RedGainCam2TB.Text)
+        dualSnapshot.snapcam2.ShutterType = 0
+        dualSnapshot.snapcam2.StrobeDelay = Convert.ToSingle(StrobeDelayCam2TB.Text)
+        dualSnapshot.snapcam2.StrobeFlags = 0
         If StrobeCam2CB.Checked = True Then
-            mythread.snapcam2.StrobeFlags = 1
+            dualSnapshot.snapcam2.StrobeFlags = 1
         End If
-        mythread.snapcam2.Timeout = Convert.ToSingle(TimeoutCam2TB.Text)
-        mythread.snapcam2.UseHwTrigger = False
+        dualSnapshot.snapcam2.Timeout = Convert.ToSingle(TimeoutCam2TB.Text)
+        dualSnapshot.snapcam2.UseHwTrigger = False
         If TriggerCam2CB.Checked = True Then
-            mythread.snapcam2.UseHwTrigger = True
+            dualSnapshot.snapcam2.UseHwTrigger = True
         End If
 
 
         ' Both snapshots run on separate threads so the two cameras expose at about the same time;
         ' which thread starts first does not matter to the wait below.
-        Dim thread1 As New System.Threading.Thread(AddressOf mythread.Cam1Snap)
-        Dim thread2 As New System.Threading.Thread(AddressOf mythread.Cam2Snap)
+        Dim thread1 As New System.Threading.Thread(AddressOf dualSnapshot.Cam1Snap)
+        Dim thread2 As New System.Threading.Thread(AddressOf dualSnapshot.Cam2Snap)
         thread2.Start()
         thread1.Start()
 
         'test if all snapshot threads have completed
-        Do While (mythread.tread1 = False) Or (mythread.tread2 = False)
+        Do While (dualSnapshot.cam1Done = False) Or (dualSnapshot.cam2Done = False)
         Loop
         ' VB "/" divides as Double, so a subsample of 0 gives Infinity and Convert.ToInt32 throws
         ' OverflowException. Example: 1280x1024 with subsample 2 gives 640*512 = 327680 bytes for
         ' 8-bit and 655360 for 16-bit.
-        sizeImage = (Convert.ToInt32((mythread.snapcam1.Format.Width / mythread.snapcam1.Format.SubSampleX) * (mythread.snapcam1.Format.Height / mythread.snapcam1.Format.SubSampleY)))
-        If mythread.snapcam1.Format.PixelFormat = LucamPixelFormat.PF_16 Then
+        sizeImage = (Convert.ToInt32((dualSnapshot.snapcam1.Format.Width / dualSnapshot.snapcam1.Format.SubSampleX) * (dualSnapshot.snapcam1.Format.Height / dualSnapshot.snapcam1.Format.SubSampleY)))
+        If dualSnapshot.snapcam1.Format.PixelFormat = LucamPixelFormat.PF_16 Then
             sizeImage = sizeImage * 2
         End If
-        sizeImageCam2 = (Convert.ToInt32((mythread.snapcam2.Format.Width / mythread.snapcam2.Format.SubSampleX) * (mythread.snapcam2.Format.Height / mythread.snapcam2.Format.SubSampleY)))
-        If mythread.snapcam2.Format.PixelFormat = LucamPixelFormat.PF_16 Then
+        sizeImageCam2 = (Convert.ToInt32((dualSnapshot.snapcam2.Format.Width / dualSnapshot.snapcam2.Format.SubSampleX) * (dualSnapshot.snapcam2.Format.Height / dualSnapshot.snapcam2.Format.SubSampleY)))
+        If dualSnapshot.snapcam2.Format.PixelFormat = LucamPixelFormat.PF_16 Then
             sizeImageCam2 = sizeImageCam2 * 2
         End If
 
@@ -126,8 +126,8 @@ Partial Public Class snapshot
         ReDim rgbImage(sizeImage * 3)
         ReDim rawImageCam2(sizeImageCam2)
         ReDim rgbImageCam2(sizeImageCam2 * 3)
-        rawImage = mythread.rawImageCam1
-        rawImageCam2 = mythread.rawImageCam2
+        rawImage = dualSnapshot.rawImageCam1
+        rawImageCam2 = dualSnapshot.rawImageCam2
         'convert raw data to RGB and store into pictureBufferNB array
         Select Case DemosaicingMethodCB.SelectedIndex
             Case 0
@@ -197,38 +197,38 @@ Partial Public Class snapshot
             Case Else
                 convert2.CorrectionMatrix = LucamCorrectionMatrix.LucamIdentity
         End Select
-        If mythread.snapcam1.Format.PixelFormat = LucamPixelFormat.PF_8 Then
+        If dualSnapshot.snapcam1.Format.PixelFormat = LucamPixelFormat.PF_8 Then
             ' The size passed here must match the one used for sizeImage, or the buffers and the
             ' bitmap disagree. Each dimension is rounded on its own (1001/2 = 500.5 rounds to 500,
             ' to even), while sizeImage rounds the product.
-            framesuccess = dll.LucamConvertFrameToRgb24(hCam, rgbImage, rawImage, Convert.ToInt32(mythread.snapcam1.Format.Width / mythread.snapcam1.Format.SubSampleX), Convert.ToInt32(mythread.snapcam1.Format.Height / mythread.snapcam1.Format.SubSampleY), mythread.snapcam1.Format.PixelFormat, conversion)
+            framesuccess = dll.LucamConvertFrameToRgb24(hCam, rgbImage, rawImage, Convert.ToInt32(dualSnapshot.snapcam1.Format.Width / dualSnapshot.snapcam1.Format.SubSampleX), Convert.ToInt32(dualSnapshot.snapcam1.Format.Height / dualSnapshot.snapcam1.Format.SubSampleY), dualSnapshot.snapcam1.Format.PixelFormat, conversion)
             If Not framesuccess Then
                 MessageBox.Show("Error: Cannot convert first camera Raw Image to RGB Image")
                 ' Leaving here skips the second camera as well, so a failure on camera 1 leaves
                 ' camera 2's previous image on screen.
                 Exit Sub
             End If
-            bm = New Bitmap(Convert.ToInt32(mythread.snapcam1.Format.Width / mythread.snapcam1.Format.SubSampleX), Convert.ToInt32(mythread.snapcam1.Format.Height / mythread.snapcam1.Format.SubSampleY), PixelFormat.Format24bppRgb)
+            bm = New Bitmap(Convert.ToInt32(dualSnapshot.snapcam1.Format.Width / dualSnapshot.snapcam1.Format.SubSampleX), Convert.ToInt32(dualSnapshot.snapcam1.Format.Height / dualSnapshot.snapcam1.Format.SubSampleY), PixelFormat.Format24bppRgb)
             bd = New BitmapData
-            rect = New Rectangle(0, 0, Convert.ToInt32(mythread.snapcam1.Format.Width / mythread.snapcam1.Format.SubSampleX), Convert.ToInt32(mythread.snapcam1.Format.Height / mythread.snapcam1.Format.SubSampleY))
+            rect = New Rectangle(0, 0, Convert.ToInt32(dualSnapshot.snapcam1.Format.Width / dualSnapshot.snapcam1.Format.SubSampleX), Convert.ToInt32(dualSnapshot.snapcam1.Format.Height / dualSnapshot.snapcam1.Format.SubSampleY))
             bd = bm.LockBits(rect, ImageLockMode.ReadWrite, PixelFormat.Format24bppRgb, bd)
-            System.Runtime.InteropServices.Marshal.Copy(rgbImage, 0, bd.Scan0, Convert.ToInt32((mythread.snapcam1.Format.Width / mythread.snapcam1.Format.SubSampleX) * (mythread.snapcam1.Format.Height / mythread.snapcam1.Format.SubSampleY) * 3))
+            System.Runtime.InteropServices.Marshal.Copy(rgbImage, 0, bd.Scan0, Convert.ToInt32((dualSnapshot.snapcam1.Format.Width / dualSnapshot.snapcam1.Format.SubSampleX) * (dualSnapshot.snapcam1.Format.Height / dualSnapshot.snapcam1.Format.SubSampleY) * 3))
             bm.UnlockBits(bd)
             ' Called after UnlockBits, because the bitmap cannot be rotated or flipped while its
             ' bits are locked.
             bm.RotateFlip(RotateFlipType.RotateNoneFlipY)
         End If
-        If mythread.snapcam1.Format.PixelFormat = LucamPixelFormat.PF_16 Then
-            framesuccess = dll.LucamConvertFrameToRgb48(hCam, rgbImage, rawImage, Convert.ToInt32(mythread.snapcam1.Format.Width / mythread.snapcam1.Format.SubSampleX), Convert.ToInt32(mythread.snapcam1.Format.Height / mythread.snapcam1.Format.SubSampleY), mythread.snapcam1.Format.PixelFormat, conversion)
+        If dualSnapshot.snapcam1.Format.PixelFormat = LucamPixelFormat.PF_16 Then
+            framesuccess = dll.LucamConvertFrameToRgb48(hCam, rgbImage, rawImage, Convert.ToInt32(dualSnapshot.snapcam1.Format.Width / dualSnapshot.snapcam1.Format.SubSampleX), Convert.ToInt32(dualSnapshot.snapcam1.Format.Height / dualSnapshot.snapcam1.Format.SubSampleY), dualSnapshot.snapcam1.Format.PixelFormat, conversion)
             If Not framesuccess Then
                 MessageBox.Show("Error: Cannot convert Raw Image to RGB Image")
                 Exit Sub
             End If
-            bm = New Bitmap(Convert.ToInt32(mythread.snapcam1.Format.Width / mythread.snapcam1.Format.SubSampleX), Convert.ToInt32(mythread.snapcam1.Format.Height / mythread.snapcam1.Format.SubSampleY), PixelFormat.Format48bppRgb)
+            bm = New Bitmap(Convert.ToInt32(dualSnapshot.snapcam1.Format.Width / dualSnapshot.snapcam1.Format.SubSampleX), Convert.ToInt32(dualSnapshot.snapcam1.Format.Height / dualSnapshot.snapcam1.Format.SubSampleY), PixelFormat.Format48bppRgb)
             bd = New BitmapData
-            rect = New Rectangle(0, 0, Convert.ToInt32(mythread.snapcam1.Format.Width / mythread.snapcam1.Format.SubSampleX), Convert.ToInt32(mythread.snapcam1.Format.Height / mythread.snapcam1.Format.SubSampleY))
+            rect = New Rectangle(0, 0, Convert.ToInt32(dualSnapshot.snapcam1.Format.Width / dualSnapshot.snapcam1.Format.SubSampleX), Convert.ToInt32(dualSnapshot.snapcam1.Format.Height / dualSnapshot.snapcam1.Format.SubSampleY))
             bd = bm.LockBits(rect, ImageLockMode.ReadWrite, PixelFormat.Format48bppRgb, bd)
-            System.Runtime.InteropServices.Marshal.Copy(rgbImage, 0, bd.Scan0, Convert.ToInt32((mythread.snapcam1.Format.Width / mythread.snapcam1.Format.SubSampleX) * (mythread.snapcam1.Format.Height / mythread.snapcam1.Format.SubSampleY) * 3 * 2))
+            System.Runtime.InteropServices.Marshal.Copy(rgbImage, 0, bd.Scan0, Convert.ToInt32((dualSnapshot.snapcam1.Format.Width / dualSnapshot.snapcam1.Format.SubSampleX) * (dualSnapshot.snapcam1.Format.Height / dualSnapshot.snapcam1.Format.SubSampleY) * 3 * 2))
             bm.UnlockBits(bd)
             bm.RotateFlip(RotateFlipType.RotateNoneFlipY)
         End If
@@ -238,33 +238,33 @@ Partial Public Class snapshot
         SaveBtn.Enabled = True
 
         'convert 2nd cam raw data to RGB and store into pictureBufferNB array
-        If mythread.snapcam2.Format.PixelFormat = LucamPixelFormat.PF_8 Then
+        If dualSnapshot.snapcam2.Format.PixelFormat = LucamPixelFormat.PF_8 Then
             ' bm is reused. snapPB already holds camera 1's bitmap, so assigning a new one here
             ' does not change it.
-            framesuccess = dll.LucamConvertFrameToRgb24(hCamCam2, rgbImageCam2, rawImageCam2, Convert.ToInt32(mythread.snapcam2.Format.Width / mythread.snapcam2.Format.SubSampleX), Convert.ToInt32(mythread.snapcam2.Format.Height / mythread.snapcam2.Format.SubSampleY), mythread.snapcam2.Format.PixelFormat, convert2)
+            framesuccess = dll.LucamConvertFrameToRgb24(hCamCam2, rgbImageCam2, rawImageCam2, Convert.ToInt32(dualSnapshot.snapcam2.Format.Width / dualSnapshot.snapcam2.Format.SubSampleX), Convert.ToInt32(dualSnapshot.snapcam2.Format.Height / dualSnapshot.snapcam2.Format.SubSampleY), dualSnapshot.snapcam2.Format.PixelFormat, convert2)
             If Not framesuccess Then
                 MessageBox.Show("Error: Cannot convert second camera Raw Image to RGB Image")
                 Exit Sub
             End If
-            bm = New Bitmap(Convert.ToInt32(mythread.snapcam2.Format.Width / mythread.snapcam2.Format.SubSampleX), Convert.ToInt32(mythread.snapcam2.Format.Height / mythread.snapcam2.Format.SubSampleY), PixelFormat.Format24bppRgb)
+            bm = New Bitmap(Convert.ToInt32(dualSnapshot.snapcam2.Format.Width / dualSnapshot.snapcam2.Format.SubSampleX), Convert.ToInt32(dualSnapshot.snapcam2.Format.Height / dualSnapshot.snapcam2.Format.SubSampleY), PixelFormat.Format24bppRgb)
             bd = New BitmapData
-            rect = New Rectangle(0, 0, Convert.ToInt32(mythread.snapcam2.Format.Width / mythread.snapcam2.Format.SubSampleX), Convert.ToInt32(mythread.snapcam2.Format.Height / mythread.snapcam2.Format.SubSampleY))
+            rect = New Rectangle(0, 0, Convert.ToInt32(dualSnapshot.snapcam2.Format.Width / dualSnapshot.snapcam2.Format.SubSampleX), Convert.ToInt32(dualSnapshot.snapcam2.Format.Height / dualSnapshot.snapcam2.Format.SubSampleY))
             bd = bm.LockBits(rect, ImageLockMode.ReadWrite, PixelFormat.Format24bppRgb, bd)
-            System.Runtime.InteropServices.Marshal.Copy(rgbImageCam2, 0, bd.Scan0, Convert.ToInt32((mythread.snapcam2.Format.Width / mythread.snapcam2.Format.SubSampleX) * (mythread.snapcam2.Format.Height / mythread.snapcam2.Format.SubSampleY) * 3))
+            System.Runtime.InteropServices.Marshal.Copy(rgbImageCam2, 0, bd.Scan0, Convert.ToInt32((dualSnapshot.snapcam2.Format.Width / dualSnapshot.snapcam2.Format.SubSampleX) * (dualSnapshot.snapcam2.Format.Height / dualSnapshot.snapcam2.Format.SubSampleY) * 3))
             bm.UnlockBits(bd)
             bm.RotateFlip(RotateFlipType.RotateNoneFlipY)
         End If
-        If mythread.snapcam2.Format.PixelFormat = LucamPixelFormat.PF_16 Then
-            framesuccess = dll.LucamConvertFrameToRgb48(hCamCam2, rgbImageCam2, rawImageCam2, Convert.ToInt32(mythread.snapcam2.Format.Width / mythread.snapcam2.Format.SubSampleX), Convert.ToInt32(mythread.snapcam2.Format.Height / mythread.snapcam2.Format.SubSampleY), mythread.snapcam2.Format.PixelFormat, convert2)
+        If dualSnapshot.snapcam2.Format.PixelFormat = LucamPixelFormat.PF_16 Then
+            framesuccess = dll.LucamConvertFrameToRgb48(hCamCam2, rgbImageCam2, rawImageCam2, Convert.ToInt32(dualSnapshot.snapcam2.Format.Width / dualSnapshot.snapcam2.Format.SubSampleX), Convert.ToInt32(dualSnapshot.snapcam2.Format.Height / dualSnapshot.snapcam2.Format.SubSampleY), dualSnapshot.snapcam2.Format.PixelFormat, convert2)
             If Not framesuccess Then
                 MessageBox.Show("Error: Cannot convert Raw Image to RGB Image")
                 Exit Sub
             End If
-            bm = New Bitmap(Convert.ToInt32(mythread.snapcam2.Format.Width / mythread.snapcam2.Format.SubSampleX), Convert.ToInt32(mythread.snapcam2.Format.Height / mythread.snapcam2.Format.SubSampleY), PixelFormat.Format48bppRgb)
+            bm = New Bitmap(Convert.ToInt32(dualSnapshot.snapcam2.Format.Width / dualSnapshot.snapcam2.Format.SubSampleX), Convert.ToInt32(dualSnapshot.snapcam2.Format.Height / dualSnapshot.snapcam2.Format.SubSampleY), PixelFormat.Format48bppRgb)
             bd = New BitmapData
-            rect = New Rectangle(0, 0, Convert.ToInt32(mythread.snapcam2.Format.Width / mythread.snapcam2.Format.SubSampleX), Convert.ToInt32(mythread.snapcam2.Format.Height / mythread.snapcam2.Format.SubSampleY))
+            rect = New Rectangle(0, 0, Convert.ToInt32(dualSnapshot.snapcam2.Format.Width / dualSnapshot.snapcam2.Format.SubSampleX), Convert.ToInt32(dualSnapshot.snapcam2.Format.Height / dualSnapshot.snapcam2.Format.SubSampleY))
             bd = bm.LockBits(rect, ImageLockMode.ReadWrite, PixelFormat.Format48bppRgb, bd)
-            System.Runtime.InteropServices.Marshal.Copy(rgbImageCam2, 0, bd.Scan0, Convert.ToInt32((mythread.snapcam2.Format.Width / mythread.snapcam2.Format.SubSampleX) * (mythread.snapcam2.Format.Height / mythread.snapcam2.Format.SubSampleY) * 3 * 2))
+            System.Runtime.InteropServices.Marshal.Copy(rgbImageCam2, 0, bd.Scan0, Convert.ToInt32((dualSnapshot.snapcam2.Format.Width / dualSnapshot.snapcam2.Format.SubSampleX) * (dualSnapshot.snapcam2.Format.Height / dualSnapshot.snapcam2.Format.SubSampleY) * 3 * 2))
             bm.UnlockBits(bd)
             bm.RotateFlip(RotateFlipType.RotateNoneFlipY)
         End If
@@ -523,17 +523,17 @@ End Class
 ''' <summary>
 ''' The two snapshots of DualSnapshotBtn_Click, each taken on its own thread.
 ''' </summary>
-Public Class mythread
+Public Class DualSnapshotThreads
     Public cam1, cam2 As IntPtr
     Public snapcam1, snapcam2 As LucamSnapshot
-    Public tread1, tread2 As Boolean
+    Public cam1Done, cam2Done As Boolean
     Public rawImageCam1, rawImageCam2 As Byte()
 
     Public Sub Cam1Snap()
         Try
             rawImageCam1 = Snap(cam1, snapcam1)
         Finally
-            tread1 = True
+            cam1Done = True
         End Try
     End Sub
 
@@ -541,7 +541,7 @@ Public Class mythread
         Try
             rawImageCam2 = Snap(cam2, snapcam2)
         Finally
-            tread2 = True
+            cam2Done = True
         End Try
     End Sub
 
