@@ -35,7 +35,7 @@ Public Class enumcams
                 macaddress = True
             End If
             CameraClose(lHandle)
-            lHandle = 0
+            lHandle = IntPtr.Zero
         End If
 
         ' Array index i is zero-based, but camera numbers passed to the API are one-based, hence i

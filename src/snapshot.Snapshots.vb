@@ -31,12 +31,10 @@ Partial Public Class snapshot
         dualSnapshot.snapcam1.Format.FlagsX = 0
         dualSnapshot.snapcam1.Format.FlagsY = 0
         dualSnapshot.snapcam1.Format.Height = Convert.ToInt32(HeightTB.Text)
-        ' 0 and 1 must stay equal to PF_8 and PF_16, because only those two values reach the
-        ' conversion branches below.
-        dualSnapshot.snapcam1.Format.PixelFormat = 0
+        dualSnapshot.snapcam1.Format.PixelFormat = LucamPixelFormat.PF_8
 
         If Pf16RB.Checked = True Then
-            dualSnapshot.snapcam1.Format.PixelFormat = 1
+            dualSnapshot.snapcam1.Format.PixelFormat = LucamPixelFormat.PF_16
         End If
 
         ' One text box feeds both axes, so subsampling is always the same in X and Y.
@@ -68,10 +66,10 @@ Partial Public Class snapshot
         dualSnapshot.snapcam2.Format.FlagsX = 0
         dualSnapshot.snapcam2.Format.FlagsY = 0
         dualSnapshot.snapcam2.Format.Height = Convert.ToInt32(HeightCam2TB.Text)
-        dualSnapshot.snapcam2.Format.PixelFormat = 0
+        dualSnapshot.snapcam2.Format.PixelFormat = LucamPixelFormat.PF_8
 
         If Pf16Cam2RB.Checked = True Then
-            dualSnapshot.snapcam2.Format.PixelFormat = 1
+            dualSnapshot.snapcam2.Format.PixelFormat = LucamPixelFormat.PF_16
         End If
 
         dualSnapshot.snapcam2.Format.SubSampleX = Convert.ToInt16(SubCam2TB.Text)
@@ -371,9 +369,9 @@ Partial Public Class snapshot
         For camIndex As Integer = 0 To nCameras - 1
             imageSize = pictureBuffer(camIndex).Format.Width * pictureBuffer(camIndex).Format.Height
 
-            ' The pixel format 0 passed here must stay in step with the PF_8 set for every camera
+            ' The pixel format passed here must stay in step with the PF_8 set for every camera
             ' above.
-            LucamConvertFrameToRgb24(hCams(camIndex), rgbImage(camIndex), rawImage(camIndex), pictureBuffer(camIndex).Format.Width, pictureBuffer(camIndex).Format.Height, 0, conversion)
+            LucamConvertFrameToRgb24(hCams(camIndex), rgbImage(camIndex), rawImage(camIndex), pictureBuffer(camIndex).Format.Width, pictureBuffer(camIndex).Format.Height, LucamPixelFormat.PF_8, conversion)
             bitmaps(camIndex) = New Bitmap(pictureBuffer(camIndex).Format.Width, pictureBuffer(camIndex).Format.Height, PixelFormat.Format24bppRgb)
             rect = New Rectangle(0, 0, pictureBuffer(camIndex).Format.Width, pictureBuffer(camIndex).Format.Height)
 
@@ -493,12 +491,12 @@ End Class
 Partial Public Class snapshot
 
     ''' <summary>
-    ''' With activate False, flag stays 0, so exposure is written as a plain value and
+    ''' With activate False, flag stays DEFAULT_FLAG, so exposure is written as a plain value and
     ''' AeTarget and AeMaxIntensity are left unchanged. Returns False after showing a message if
     ''' any property call throws.
     ''' </summary>
     Private Function autoexpose(camera As IntPtr, target As Integer, exposure As Single, maxIntensity As Integer, activate As Boolean) As Boolean
-        Dim flag As LucamPropertyFlag = 0
+        Dim flag As LucamPropertyFlag = LucamPropertyFlag.DEFAULT_FLAG
         Dim success As Boolean = True
         If activate Then
             flag = LucamPropertyFlag.Auto

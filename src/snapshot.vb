@@ -419,9 +419,9 @@ Partial Public Class snapshot
                 MessageBox.Show("Error: Cannot write exposure value.")
             End If
         Else ' re-enable Exposure BestFit
-            ' "----" in the exposure box writes EXPOSURE 0 with flags 0 instead of calling
+            ' "----" in the exposure box writes EXPOSURE 0 with DEFAULT_FLAG instead of calling
             ' autoexpose.
-            SetProperty(hCam, LucamProperty.EXPOSURE, 0, 0)
+            SetProperty(hCam, LucamProperty.EXPOSURE, 0, LucamPropertyFlag.DEFAULT_FLAG)
         End If
 
         ' change other video format
@@ -464,8 +464,8 @@ Partial Public Class snapshot
                 myVideoFormat.SubSampleY = Convert.ToInt16(SubTB.Text)
             End If
 
-            ' This stays 0 unless the 16-bit button is checked; Pf8RB is not consulted here.
-            myVideoFormat.PixelFormat = 0
+            ' This stays PF_8 unless the 16-bit button is checked; Pf8RB is not consulted here.
+            myVideoFormat.PixelFormat = LucamPixelFormat.PF_8
             If Pf16RB.Checked Then
                 myVideoFormat.PixelFormat = LucamPixelFormat.PF_16
             End If
@@ -605,7 +605,7 @@ Partial Public Class snapshot
                 MessageBox.Show("Error: Cannot write exposure value.")
             End If
         Else ' re-enable Exposure BestFit
-            SetProperty(hCamCam2, LucamProperty.EXPOSURE, 0, 0)
+            SetProperty(hCamCam2, LucamProperty.EXPOSURE, 0, LucamPropertyFlag.DEFAULT_FLAG)
         End If
 
         If (PixelFormatCam2GB.Enabled Or ImageFormatCam2GB.Enabled) Then
@@ -639,7 +639,7 @@ Partial Public Class snapshot
                 myVideoFormat.SubSampleY = Convert.ToInt16(SubCam2TB.Text)
             End If
 
-            myVideoFormat.PixelFormat = 0
+            myVideoFormat.PixelFormat = LucamPixelFormat.PF_8
             If Pf16Cam2RB.Checked Then
                 myVideoFormat.PixelFormat = LucamPixelFormat.PF_16
             End If
