@@ -466,7 +466,7 @@ Partial Public Class snapshot
         ' interface.
         dll.LucamSelectExternInterface(td.camInterface)
         hCamera = api.CameraOpen(td.index)
-        If Not dll.LucamStreamVideoControl(hCamera, LucamStreamMode.StartDisplay, td.window) Then
+        If Not dll.LucamStreamVideoControl(hCamera, LucamStreamMode.START_DISPLAY, td.window) Then
             MessageBox.Show("erroe: cannot start video in thread")
         Else
             Try
@@ -474,7 +474,7 @@ Partial Public Class snapshot
                 ' ThreadInterruptedException, which is the path that stops streaming.
                 Thread.Sleep(-1)
             Catch ex As ThreadInterruptedException
-                dll.LucamStreamVideoControl(hCamera, LucamStreamMode.StopStreaming, td.window)
+                dll.LucamStreamVideoControl(hCamera, LucamStreamMode.STOP_STREAMING, td.window)
             End Try
         End If
         ' Reached both when streaming failed to start and after it stops, so the camera is closed
@@ -506,7 +506,7 @@ Partial Public Class snapshot
                 api.SetProperty(camera, LucamProperty.AeTarget, target, flag)
                 api.SetProperty(camera, LucamProperty.AeMaxIntensity, maxIntensity, flag)
             End If
-            api.SetProperty(camera, LucamProperty.Exposure, exposure, flag)
+            api.SetProperty(camera, LucamProperty.EXPOSURE, exposure, flag)
         Catch ex As Exception
             success = False
             MessageBox.Show("Error: Cannot set the Auto continuous exposure function on this camera.")

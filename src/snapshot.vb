@@ -1,4 +1,4 @@
-Imports Lumenera.USB.APi
+Imports Lumenera.USB.api
 Imports Lumenera.USB.dll
 Imports System.Threading
 Imports System.Runtime.InteropServices
@@ -71,7 +71,7 @@ Partial Public Class snapshot
         ' check the type of the camera
         If hCam = IntPtr.Zero = False Then
             Dim Cam1Type As Single
-            Cam1Type = Lumenera.USB.APi.GetProperty(hCam, LucamProperty.CAMERA_TYPE)
+            Cam1Type = Lumenera.USB.api.GetProperty(hCam, LucamProperty.CAMERA_TYPE)
 
             If Cam1Type = 0 Then
                 'gray scale camera
@@ -81,7 +81,7 @@ Partial Public Class snapshot
                 GainGreen2TB.Enabled = False
                 GainBlueTB.Enabled = False
                 'flip for mono camera
-                Lumenera.USB.APi.SetProperty(hCam, Lumenera.USB.dll.LucamProperty.FLIPPING, LucamFlippingFormat.FLIP_VERTICAL)
+                Lumenera.USB.api.SetProperty(hCam, Lumenera.USB.dll.LucamProperty.FLIPPING, LucamFlippingFormat.FLIP_VERTICAL)
             Else
                 isCameraPage1Mono = False
                 'color camera
@@ -104,7 +104,7 @@ Partial Public Class snapshot
         ' check the type of the camera
         If hCamCam2 = IntPtr.Zero = False Then
             Dim Cam2Type As Single
-            Cam2Type = Lumenera.USB.APi.GetProperty(hCamCam2, LucamProperty.CAMERA_TYPE)
+            Cam2Type = Lumenera.USB.api.GetProperty(hCamCam2, LucamProperty.CAMERA_TYPE)
 
             ' A CAMERA_TYPE of 0 is treated as monochrome: the colour gain boxes are disabled and
             ' the image is flipped vertically.
@@ -116,7 +116,7 @@ Partial Public Class snapshot
                 Green2GainCam2TB.Enabled = False
                 BlueGainCam2TB.Enabled = False
                 'flip for mono camera
-                Lumenera.USB.APi.SetProperty(hCamCam2, Lumenera.USB.dll.LucamProperty.FLIPPING, LucamFlippingFormat.FLIP_VERTICAL)
+                Lumenera.USB.api.SetProperty(hCamCam2, Lumenera.USB.dll.LucamProperty.FLIPPING, LucamFlippingFormat.FLIP_VERTICAL)
             Else
                 isCameraPage2Mono = False
                 'color camera

@@ -36,9 +36,7 @@ Namespace Lumenera.USB
 
         Public Enum LucamStreamMode
             STOP_STREAMING = 0
-            StopStreaming = 0
             START_DISPLAY = 2
-            StartDisplay = 2
         End Enum
 
         Public Enum LucamPixelFormat
