@@ -40,7 +40,7 @@ Public Class enumcams
 
         ' Array index i is zero-based, but camera numbers passed to the API are one-based, hence i
         ' + 1.
-        For i = 0 To numCameras - 1 Step +1
+        For i = 0 To numCameras - 1
 
             Dim serial As String
 
@@ -74,7 +74,7 @@ Public Class enumcams
         Dim thhandle As IntPtr
 
         ' Runs zero times when no cameras were found.
-        For i = 0 To numCameras - 1 Step +1
+        For i = 0 To numCameras - 1
 
             Dim serial As String
 

@@ -441,7 +441,7 @@ Partial Public Class snapshot
         End If
         ReDim rawImage(sizeImage)
         ' 0 To 3 is inclusive, so this runs four snapshot-and-adjust passes.
-        For i As Integer = 0 To 3 Step 1
+        For i As Integer = 0 To 3
             LucamTakeSnapshot(hCam, snap1, rawImage)
             LucamAdjustWhiteBalanceFromSnapshot(hCam, snap1, rawImage, 1, 1, 0, 0, snap1.Format.Width \ snap1.Format.SubSampleX, snap1.Format.Height \ snap1.Format.SubSampleY)
         Next

@@ -69,7 +69,7 @@ Partial Public Class snapshot
         hCam = CamConnection(ConnectBtn, PreviewBtn, Convert.ToInt32(hCamTB.Text), hCam)
 
         ' check the type of the camera
-        If hCam = IntPtr.Zero = False Then
+        If hCam <> IntPtr.Zero Then
             Dim Cam1Type As Single
             Cam1Type = Lumenera.USB.api.GetProperty(hCam, LucamProperty.CAMERA_TYPE)
 
@@ -102,7 +102,7 @@ Partial Public Class snapshot
         hCamCam2 = CamConnection(ConnectCam2Btn, PreviewCam2Btn, Convert.ToInt32(hCamCam2TB.Text), hCamCam2)
 
         ' check the type of the camera
-        If hCamCam2 = IntPtr.Zero = False Then
+        If hCamCam2 <> IntPtr.Zero Then
             Dim Cam2Type As Single
             Cam2Type = Lumenera.USB.api.GetProperty(hCamCam2, LucamProperty.CAMERA_TYPE)
 
