@@ -9,11 +9,11 @@ Public Class enumcams
     ''' </summary>
     Private Sub enumcams_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        Dim lgcamid As LgcamIPConfiguration
-        Dim macaddress As Boolean = False
-        Dim reserved(6) As Byte
-        Dim ifcfg As LgcamIPConfiguration
-        Dim ifreserved(6) As Byte
+        Dim cameraConfiguration As LgcamIPConfiguration
+        Dim isGige As Boolean = False
+        Dim cameraMac(6) As Byte
+        Dim hostConfiguration As LgcamIPConfiguration
+        Dim hostMac(6) As Byte
         Dim serialstr As String = String.Empty
 
         Dim numCameras As Integer = LucamNumCameras()
@@ -32,7 +32,7 @@ Public Class enumcams
         If (numCameras > 0) Then
             Dim lHandle As IntPtr = CameraOpen(1)
             If ((QueryExternInterface(lHandle) = LucamExternalInterface.External_Interface_Gige)) Then
-                macaddress = True
+                isGige = True
             End If
             CameraClose(lHandle)
             lHandle = IntPtr.Zero
@@ -44,13 +44,13 @@ Public Class enumcams
 
             Dim serial As String
 
-            If (macaddress) Then
+            If (isGige) Then
 
-                LgcamGetIPConfiguration((i + 1), reserved, lgcamid, ifreserved, ifcfg)
+                LgcamGetIPConfiguration((i + 1), cameraMac, cameraConfiguration, hostMac, hostConfiguration)
 
                 ' Six bytes as two-digit hex joined by dots, e.g. 0, 26, 255, 1, 2, 3 gives
                 ' "00.1A.FF.01.02.03". Byte 6 is never shown.
-                serial = System.String.Format("{0:X2}.{1:X2}.{2:X2}.{3:X2}.{4:X2}.{5:X2}", reserved(0), reserved(1), reserved(2), reserved(3), reserved(4), reserved(5))
+                serial = System.String.Format("{0:X2}.{1:X2}.{2:X2}.{3:X2}.{4:X2}.{5:X2}", cameraMac(0), cameraMac(1), cameraMac(2), cameraMac(3), cameraMac(4), cameraMac(5))
             Else
 
                 serial = EnumResult(i).SerialNumber.ToString()
@@ -84,11 +84,11 @@ Public Class enumcams
             ' Get the version information struct of the opened camera
             SingleResult(i) = GetVersion(thhandle)
 
-            If (macaddress) Then
+            If (isGige) Then
 
-                LgcamGetIPConfiguration((i + 1), reserved, lgcamid, ifreserved, ifcfg)
+                LgcamGetIPConfiguration((i + 1), cameraMac, cameraConfiguration, hostMac, hostConfiguration)
 
-                serial = System.String.Format("{0:X2}.{1:X2}.{2:X2}.{3:X2}.{4:X2}.{5:X2}", reserved(0), reserved(1), reserved(2), reserved(3), reserved(4), reserved(5))
+                serial = System.String.Format("{0:X2}.{1:X2}.{2:X2}.{3:X2}.{4:X2}.{5:X2}", cameraMac(0), cameraMac(1), cameraMac(2), cameraMac(3), cameraMac(4), cameraMac(5))
             Else
 
                 serial = SingleResult(i).SerialNumber.ToString()
