@@ -11,7 +11,7 @@ Partial Class snapshot
     Friend WithEvents Label24 As System.Windows.Forms.Label
     Friend WithEvents Label23 As System.Windows.Forms.Label
     Friend WithEvents Label27 As System.Windows.Forms.Label
-    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents EnumCamerasBtn As System.Windows.Forms.Button
     Public WithEvents Label25 As System.Windows.Forms.Label
     Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
     Friend WithEvents TBCamera1FrameCounter As System.Windows.Forms.TextBox

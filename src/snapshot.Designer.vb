@@ -37,9 +37,9 @@ Partial Class snapshot
         Me.Label24 = New System.Windows.Forms.Label()
         Me.Label25 = New System.Windows.Forms.Label()
         Me.Label27 = New System.Windows.Forms.Label()
-        Me.Button1 = New System.Windows.Forms.Button()
+        Me.EnumCamerasBtn = New System.Windows.Forms.Button()
         Me.SyncSnapshotBtn = New System.Windows.Forms.Button()
-        Me.Button2 = New System.Windows.Forms.Button()
+        Me.SnapshotWhiteBalanceBtn = New System.Windows.Forms.Button()
         Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
         Me.TBCamera1FrameCounter = New System.Windows.Forms.TextBox()
         Me.TBCamera2FrameCounter = New System.Windows.Forms.TextBox()
@@ -318,15 +318,15 @@ Partial Class snapshot
         Me.Label27.Text = "Camera 2 Video"
         Me.Label27.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
-        'Button1
+        'EnumCamerasBtn
         '
-        Me.Button1.Location = New System.Drawing.Point(130, 16)
-        Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(81, 23)
-        Me.Button1.TabIndex = 2
-        Me.Button1.Text = "Enum Cameras"
-        Me.ToolTip1.SetToolTip(Me.Button1, "Button to test the different way to enumerate connected camera information.")
-        Me.Button1.UseVisualStyleBackColor = True
+        Me.EnumCamerasBtn.Location = New System.Drawing.Point(130, 16)
+        Me.EnumCamerasBtn.Name = "EnumCamerasBtn"
+        Me.EnumCamerasBtn.Size = New System.Drawing.Size(81, 23)
+        Me.EnumCamerasBtn.TabIndex = 2
+        Me.EnumCamerasBtn.Text = "Enum Cameras"
+        Me.ToolTip1.SetToolTip(Me.EnumCamerasBtn, "Button to test the different way to enumerate connected camera information.")
+        Me.EnumCamerasBtn.UseVisualStyleBackColor = True
         '
         'SyncSnapshotBtn
         '
@@ -338,15 +338,15 @@ Partial Class snapshot
         Me.ToolTip1.SetToolTip(Me.SyncSnapshotBtn, "Takes a synchronous snapshot with every camera.")
         Me.SyncSnapshotBtn.UseVisualStyleBackColor = True
         '
-        'Button2
+        'SnapshotWhiteBalanceBtn
         '
-        Me.Button2.Location = New System.Drawing.Point(308, 16)
-        Me.Button2.Name = "Button2"
-        Me.Button2.Size = New System.Drawing.Size(85, 23)
-        Me.Button2.TabIndex = 4
-        Me.Button2.Text = "Snapshot WB"
-        Me.ToolTip1.SetToolTip(Me.Button2, "White-balances camera 1's gains from its snapshots.")
-        Me.Button2.UseVisualStyleBackColor = True
+        Me.SnapshotWhiteBalanceBtn.Location = New System.Drawing.Point(308, 16)
+        Me.SnapshotWhiteBalanceBtn.Name = "SnapshotWhiteBalanceBtn"
+        Me.SnapshotWhiteBalanceBtn.Size = New System.Drawing.Size(85, 23)
+        Me.SnapshotWhiteBalanceBtn.TabIndex = 4
+        Me.SnapshotWhiteBalanceBtn.Text = "Snapshot WB"
+        Me.ToolTip1.SetToolTip(Me.SnapshotWhiteBalanceBtn, "White-balances camera 1's gains from its snapshots.")
+        Me.SnapshotWhiteBalanceBtn.UseVisualStyleBackColor = True
         '
         'TBCamera1FrameCounter
         '
@@ -1717,9 +1717,9 @@ Partial Class snapshot
         Me.ClientSize = New System.Drawing.Size(1187, 849)
         Me.Controls.Add(Me.TBCamera2FrameCounter)
         Me.Controls.Add(Me.TBCamera1FrameCounter)
-        Me.Controls.Add(Me.Button1)
+        Me.Controls.Add(Me.EnumCamerasBtn)
         Me.Controls.Add(Me.SyncSnapshotBtn)
-        Me.Controls.Add(Me.Button2)
+        Me.Controls.Add(Me.SnapshotWhiteBalanceBtn)
         Me.Controls.Add(Me.Label27)
         Me.Controls.Add(Me.TabControl1)
         Me.Controls.Add(Me.Label23)
@@ -1817,5 +1817,5 @@ Partial Class snapshot
     Friend WithEvents Label20 As System.Windows.Forms.Label
     Friend WithEvents Label21 As System.Windows.Forms.Label
     Friend WithEvents SyncSnapshotBtn As System.Windows.Forms.Button
-    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents SnapshotWhiteBalanceBtn As System.Windows.Forms.Button
 End Class

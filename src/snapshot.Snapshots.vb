@@ -397,7 +397,7 @@ Partial Public Class snapshot
 #End Region
 
 #Region "Scan Available Cameras"
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub EnumCamerasBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EnumCamerasBtn.Click
         Dim enum1 As New enumcams
         enum1.ShowDialog()
     End Sub
@@ -405,7 +405,7 @@ Partial Public Class snapshot
     ''' Runs white balance on the first camera and writes the resulting per-channel gains back to
     ''' the text boxes. It always uses 8-bit format and a fixed gain of 1.5.
     ''' </summary>
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+    Private Sub SnapshotWhiteBalanceBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SnapshotWhiteBalanceBtn.Click
         Dim sizeImage As Integer
         Dim snap1 As LucamSnapshot
         snap1.Exposure = Convert.ToSingle(ExposureTB.Text)
@@ -482,7 +482,7 @@ Partial Public Class snapshot
         api.CameraClose(hCamera)
     End Sub
 
-    Private Sub Button2_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub SnapshotWhiteBalanceBtn_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
     End Sub
 End Class

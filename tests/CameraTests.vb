@@ -145,7 +145,7 @@ Public Class CameraTests
     Sub EnumCamerasListsEachCameraTwiceBySerialOrByMacAddressForGigE()
         Dim form As snapshot = Open()
         Click(form.ConnectBtn)
-        Dim shown As String = Click(form.Button1)
+        Dim shown As String = Click(form.EnumCamerasBtn)
         Assert.Contains("Found 2 Cameras", shown)
         Assert.Equal(2, shown.Split({"Camera serial / mac: 30010002"}, StringSplitOptions.None).Length - 1)
         Click(form.ConnectBtn)
@@ -154,7 +154,7 @@ Public Class CameraTests
         Try
             form.GigeRB.Checked = True
             Click(form.ConnectBtn)
-            shown = Click(form.Button1)
+            shown = Click(form.EnumCamerasBtn)
             Assert.Equal(2, shown.Split({"Camera serial / mac: 02.00.5E.00.00.02"}, StringSplitOptions.None).Length - 1)
             Assert.DoesNotContain("30010002", shown)
             Click(form.ConnectBtn)

@@ -95,7 +95,7 @@ Public Class SnapshotTests
     <Fact>
     Sub SnapshotWhiteBalanceBringsTheChannelsTogether()
         Dim form As snapshot = Connected()
-        Assert.Equal("", Click(form.Button2))
+        Assert.Equal("", Click(form.SnapshotWhiteBalanceBtn))
         ' The scene's cast is red 1, green 0.8, blue 0.55: the gains that even it are green / colour.
         Assert.InRange(Single.Parse(form.GainRedTB.Text), 0.78, 0.82)
         Assert.InRange(Single.Parse(form.GainBlueTB.Text), 1.42, 1.49)
@@ -103,7 +103,7 @@ Public Class SnapshotTests
         Assert.InRange(Single.Parse(form.GainGreen2TB.Text), 0.98, 1.02)
         ' A subsampled snapshot is balanced over its own, smaller image.
         form.SubTB.Text = "2"
-        Assert.Equal("", Click(form.Button2))
+        Assert.Equal("", Click(form.SnapshotWhiteBalanceBtn))
         Assert.InRange(Single.Parse(form.GainBlueTB.Text), 1.42, 1.49)
         form.Close()
     End Sub
