@@ -460,8 +460,7 @@ Partial Public Class snapshot
     ''' </summary>
     Public Shared Sub videostart(ByVal ind As Object)
         Dim hCamera As IntPtr = IntPtr.Zero
-        Dim td As New videoTD(0, 0)
-        td = CType(ind, videoTD)
+        Dim td As videoTD = CType(ind, videoTD)
         ' The interface is selected before CameraOpen so that the index refers to a camera on that
         ' interface.
         dll.LucamSelectExternInterface(td.camInterface)

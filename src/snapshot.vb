@@ -746,7 +746,7 @@ Partial Public Class snapshot
     End Sub
 
     Private Sub SaveBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveBtn.Click
-        Dim dlgFileName As New SaveFileDialog
+        Dim dlgFileName As SaveFileDialog
         ' open a Save dialog
         ' this will allow users to specify the name for the file HERE
 
@@ -809,7 +809,7 @@ Partial Public Class snapshot
     End Sub
 
     Private Sub SaveCam2Btn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveCam2Btn.Click
-        Dim dlgFileName As New SaveFileDialog
+        Dim dlgFileName As SaveFileDialog
         If IsNothing(rgbImageCam2) Then
         Else
             dlgFileName = New SaveFileDialog
