@@ -286,7 +286,7 @@ Partial Public Class snapshot
         Dim formats() As LucamFrameFormat
         Dim rawImage As Byte()()
         Dim rgbImage As Byte()()
-        Dim pictureBuffer As LucamSnapshot()
+        Dim snapshotSettings As LucamSnapshot()
         Dim bitmaps As Bitmap()
         nCameras = dll.LucamNumCameras()
 
@@ -299,7 +299,7 @@ Partial Public Class snapshot
 
         ReDim hCams(nCameras - 1)
         ReDim formats(nCameras - 1)
-        ReDim pictureBuffer(nCameras - 1)
+        ReDim snapshotSettings(nCameras - 1)
         ReDim rawImage(nCameras - 1)
         ReDim rgbImage(nCameras - 1)
         Dim bmData As BitmapData
@@ -310,45 +310,45 @@ Partial Public Class snapshot
             ' Camera numbers passed to CameraOpen start at 1, so index 0 opens camera 1.
             hCams(camIndex) = api.CameraOpen(camIndex + 1)
             formats(camIndex) = api.GetFormat(hCams(camIndex))
-            pictureBuffer(camIndex).Exposure = 20
-            pictureBuffer(camIndex).BufferLastFrame = False
-            pictureBuffer(camIndex).flReserved1 = 0
-            pictureBuffer(camIndex).flReserved2 = 0
-            pictureBuffer(camIndex).Format.FlagsX = 0
-            pictureBuffer(camIndex).Format.FlagsY = 0
-            pictureBuffer(camIndex).Format.PixelFormat = LucamPixelFormat.PF_8
-            pictureBuffer(camIndex).Format.SubSampleX = 1
-            pictureBuffer(camIndex).Format.SubSampleY = 1
-            pictureBuffer(camIndex).Format.Height = 240
-            pictureBuffer(camIndex).Format.Width = 320
-            pictureBuffer(camIndex).Format.X = 0
-            pictureBuffer(camIndex).Format.Y = 0
-            pictureBuffer(camIndex).StrobeDelay = 0
-            pictureBuffer(camIndex).Gain = 1
-            pictureBuffer(camIndex).GainBlue = 1
-            pictureBuffer(camIndex).GainGrn1 = 1
-            pictureBuffer(camIndex).GainGrn2 = 1
-            pictureBuffer(camIndex).GainRed = 1
-            pictureBuffer(camIndex).ShutterType = 0
-            pictureBuffer(camIndex).StrobeFlags = 0
-            pictureBuffer(camIndex).Timeout = 2000
-            pictureBuffer(camIndex).UseHwTrigger = False
+            snapshotSettings(camIndex).Exposure = 20
+            snapshotSettings(camIndex).BufferLastFrame = False
+            snapshotSettings(camIndex).flReserved1 = 0
+            snapshotSettings(camIndex).flReserved2 = 0
+            snapshotSettings(camIndex).Format.FlagsX = 0
+            snapshotSettings(camIndex).Format.FlagsY = 0
+            snapshotSettings(camIndex).Format.PixelFormat = LucamPixelFormat.PF_8
+            snapshotSettings(camIndex).Format.SubSampleX = 1
+            snapshotSettings(camIndex).Format.SubSampleY = 1
+            snapshotSettings(camIndex).Format.Height = 240
+            snapshotSettings(camIndex).Format.Width = 320
+            snapshotSettings(camIndex).Format.X = 0
+            snapshotSettings(camIndex).Format.Y = 0
+            snapshotSettings(camIndex).StrobeDelay = 0
+            snapshotSettings(camIndex).Gain = 1
+            snapshotSettings(camIndex).GainBlue = 1
+            snapshotSettings(camIndex).GainGrn1 = 1
+            snapshotSettings(camIndex).GainGrn2 = 1
+            snapshotSettings(camIndex).GainRed = 1
+            snapshotSettings(camIndex).ShutterType = 0
+            snapshotSettings(camIndex).StrobeFlags = 0
+            snapshotSettings(camIndex).Timeout = 2000
+            snapshotSettings(camIndex).UseHwTrigger = False
             ' 320*240 = 76800 raw bytes. ReDim takes the upper bound, so the arrays hold 76801 and
             ' 230401 elements.
-            imageSize = pictureBuffer(camIndex).Format.Width * pictureBuffer(camIndex).Format.Height
+            imageSize = snapshotSettings(camIndex).Format.Width * snapshotSettings(camIndex).Format.Height
             ReDim rawImage(camIndex)(imageSize)
             ReDim rgbImage(camIndex)(imageSize * 3)
         Next camIndex
         ' Only camera 0 gets the strobe flag, and camera 1 is kept off the hardware trigger. The
         ' nCameras check stops index 1 being used when only one camera exists.
-        pictureBuffer(0).StrobeDelay = 0
-        pictureBuffer(0).StrobeFlags = 1
+        snapshotSettings(0).StrobeDelay = 0
+        snapshotSettings(0).StrobeFlags = 1
         If nCameras > 1 Then
-            pictureBuffer(1).UseHwTrigger = False
+            snapshotSettings(1).UseHwTrigger = False
         End If
         Dim syncSnapshots As IntPtr
         Try
-            syncSnapshots = api.EnableSynchronousSnapshots(nCameras, hCams, pictureBuffer)
+            syncSnapshots = api.EnableSynchronousSnapshots(nCameras, hCams, snapshotSettings)
         Catch ex As Exception
             MessageBox.Show("Error:  Cannot enable synchronousSnapshots")
             Exit Sub
@@ -367,16 +367,16 @@ Partial Public Class snapshot
         conversion.CorrectionMatrix = LucamCorrectionMatrix.LucamIdentity
         conversion.DemosaicMethod = LucamDemosaicMethod.BetterMethodGrad
         For camIndex As Integer = 0 To nCameras - 1
-            imageSize = pictureBuffer(camIndex).Format.Width * pictureBuffer(camIndex).Format.Height
+            imageSize = snapshotSettings(camIndex).Format.Width * snapshotSettings(camIndex).Format.Height
 
             ' The pixel format passed here must stay in step with the PF_8 set for every camera
             ' above.
-            LucamConvertFrameToRgb24(hCams(camIndex), rgbImage(camIndex), rawImage(camIndex), pictureBuffer(camIndex).Format.Width, pictureBuffer(camIndex).Format.Height, LucamPixelFormat.PF_8, conversion)
-            bitmaps(camIndex) = New Bitmap(pictureBuffer(camIndex).Format.Width, pictureBuffer(camIndex).Format.Height, PixelFormat.Format24bppRgb)
-            rect = New Rectangle(0, 0, pictureBuffer(camIndex).Format.Width, pictureBuffer(camIndex).Format.Height)
+            LucamConvertFrameToRgb24(hCams(camIndex), rgbImage(camIndex), rawImage(camIndex), snapshotSettings(camIndex).Format.Width, snapshotSettings(camIndex).Format.Height, LucamPixelFormat.PF_8, conversion)
+            bitmaps(camIndex) = New Bitmap(snapshotSettings(camIndex).Format.Width, snapshotSettings(camIndex).Format.Height, PixelFormat.Format24bppRgb)
+            rect = New Rectangle(0, 0, snapshotSettings(camIndex).Format.Width, snapshotSettings(camIndex).Format.Height)
 
             bmData = bitmaps(camIndex).LockBits(rect, ImageLockMode.ReadWrite, PixelFormat.Format24bppRgb)
-            System.Runtime.InteropServices.Marshal.Copy(rgbImage(camIndex), 0, bmData.Scan0, (pictureBuffer(camIndex).Format.Width * pictureBuffer(camIndex).Format.Height * 3))
+            System.Runtime.InteropServices.Marshal.Copy(rgbImage(camIndex), 0, bmData.Scan0, (snapshotSettings(camIndex).Format.Width * snapshotSettings(camIndex).Format.Height * 3))
             bitmaps(camIndex).UnlockBits(bmData)
             bitmaps(camIndex).RotateFlip(RotateFlipType.RotateNoneFlipY)
 
