@@ -126,7 +126,7 @@ Partial Public Class snapshot
         ReDim rgbImageCam2(sizeImageCam2 * 3)
         rawImage = dualSnapshot.rawImageCam1
         rawImageCam2 = dualSnapshot.rawImageCam2
-        'convert raw data to RGB and store into pictureBufferNB array
+        'convert raw data to RGB and store into the rgbImage array
         Select Case DemosaicingMethodCB.SelectedIndex
             Case 0
                 conversion.DemosaicMethod = LucamDemosaicMethod.Downsample
@@ -235,7 +235,7 @@ Partial Public Class snapshot
         snapPB.BackgroundImage = bm
         SaveBtn.Enabled = True
 
-        'convert 2nd cam raw data to RGB and store into pictureBufferNB array
+        'convert 2nd cam raw data to RGB and store into the rgbImageCam2 array
         If dualSnapshot.snapcam2.Format.PixelFormat = LucamPixelFormat.PF_8 Then
             ' bm is reused. snapPB already holds camera 1's bitmap, so assigning a new one here
             ' does not change it.
